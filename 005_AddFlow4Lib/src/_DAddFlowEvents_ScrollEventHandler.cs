@@ -1,0 +1,9 @@
+using System.Runtime.InteropServices;
+namespace AddFlow4Lib
+{
+    /// <summary>
+    /// Delegate for Scroll; the event carries no arguments.
+    /// </summary>
+    [ComVisible(false)]
+    public delegate void _DAddFlowEvents_ScrollEventHandler();
+}
