@@ -14,6 +14,46 @@ namespace AddFlow4Lib
     public interface _DAddFlow
     {
         /// <summary>
+        /// Properties; their DispIds are not known from the repository and are numbered here in order.
+        /// </summary>
+        [DispId(1)] afNodes Nodes { [return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(2)] afNode SelectedNode { [return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(3)] afLink SelectedLink { [return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(4)] afNode PointedNode { [return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(5)] afLink PointedLink { [return: MarshalAs(UnmanagedType.Interface)] get; }
+        [DispId(6)] bool ReadOnly { get; set; }
+        [DispId(7)] bool Repaint { get; set; }
+        [DispId(8)] bool LogicalOnly { get; set; }
+        [DispId(9)] LinkStyleConstants LinkStyle { get; set; }
+        [DispId(10)] UserActionConstants LastUserAction { get; }
+        [DispId(11)] bool CanDrawLink { get; set; }
+        [DispId(12)] EditModeConstants EditMode { get; set; }
+        [DispId(13)] ShowPropertyPagesConstants ShowPropertyPages { get; set; }
+        [DispId(14)] bool CanReflexLink { get; set; }
+        [DispId(15)] AlignmentConstants Alignment { get; set; }
+        [DispId(16)] ArrowConstants ArrowDst { get; set; }
+        [DispId(17)] uint BackColor { get; set; }
+        [DispId(18)] uint ForeColor { get; set; }
+        [DispId(19)] uint DrawColor { get; set; }
+        [DispId(20)] short DrawWidth { get; set; }
+        [DispId(21)] ShapeConstants Shape { get; set; }
+        [DispId(22)] bool Transparent { get; set; }
+        [DispId(23)] EllipsisConstants Ellipsis { get; set; }
+        [DispId(24)] HandleSizeConstants SelectionHandleSize { get; set; }
+        [DispId(25)] HandleSizeConstants LinkingHandleSize { get; set; }
+        [DispId(26)] bool NoPrefix { get; set; }
+        [DispId(27)] SelectActionConstants SelectAction { get; set; }
+        [DispId(28)] bool OrthogonalDynamic { get; set; }
+        [DispId(29)] bool ShowGrid { get; set; }
+        [DispId(30)] bool SnapToGrid { get; set; }
+        [DispId(31)] int xGrid { get; set; }
+        [DispId(32)] int yGrid { get; set; }
+        [DispId(33)] MousePointerConstants MousePointer { get; set; }
+        [DispId(34)] short xZoom { get; set; }
+        [DispId(35)] short yZoom { get; set; }
+        [DispId(36)] int xScroll { get; }
+        [DispId(37)] int yScroll { get; }
+        /// <summary>
         /// Negative DispIds are the standard OLE stock members (AboutBox, DoClick, Refresh), not
         /// control-specific numbers.
         /// </summary>
@@ -113,6 +153,8 @@ namespace AddFlow4Lib
     [ComImport, DefaultMember("Item"), Guid("83B0E442-D4EE-11D4-BEDF-BAB7F1EEA455"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface INodes : IEnumerable
     {
+        [DispId(1)]
+        int Count { get; }
         [DispId(3)]
         [return: MarshalAs(UnmanagedType.Interface)]
         afNode Add([In] float Left, [In] float Top, [In] float Width, [In] float Height);

@@ -16,6 +16,65 @@ namespace AddFlow4Lib
 	[TypeLibType(TypeLibTypeFlags.FControl | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FCanCreate)]
 	public class AddFlowClass : _DAddFlow, AddFlow, _DAddFlowEvents_Event
 	{
+		[DispId(1)] public virtual extern afNodes Nodes { [return: MarshalAs(UnmanagedType.Interface)] [MethodImpl(MethodImplOptions.InternalCall)] get; }
+		[DispId(2)] public virtual extern afNode SelectedNode { [return: MarshalAs(UnmanagedType.Interface)] [MethodImpl(MethodImplOptions.InternalCall)] get; }
+		[DispId(3)] public virtual extern afLink SelectedLink { [return: MarshalAs(UnmanagedType.Interface)] [MethodImpl(MethodImplOptions.InternalCall)] get; }
+		[DispId(4)] public virtual extern afNode PointedNode { [return: MarshalAs(UnmanagedType.Interface)] [MethodImpl(MethodImplOptions.InternalCall)] get; }
+		[DispId(5)] public virtual extern afLink PointedLink { [return: MarshalAs(UnmanagedType.Interface)] [MethodImpl(MethodImplOptions.InternalCall)] get; }
+		[DispId(6)] public virtual extern bool ReadOnly { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(7)] public virtual extern bool Repaint { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(8)] public virtual extern bool LogicalOnly { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(9)] public virtual extern LinkStyleConstants LinkStyle { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(10)] public virtual extern UserActionConstants LastUserAction { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+		[DispId(11)] public virtual extern bool CanDrawLink { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(12)] public virtual extern EditModeConstants EditMode { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(13)] public virtual extern ShowPropertyPagesConstants ShowPropertyPages { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(14)] public virtual extern bool CanReflexLink { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(15)] public virtual extern AlignmentConstants Alignment { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(16)] public virtual extern ArrowConstants ArrowDst { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(17)] public virtual extern uint BackColor { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(18)] public virtual extern uint ForeColor { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(19)] public virtual extern uint DrawColor { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(20)] public virtual extern short DrawWidth { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(21)] public virtual extern ShapeConstants Shape { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(22)] public virtual extern bool Transparent { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(23)] public virtual extern EllipsisConstants Ellipsis { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(24)] public virtual extern HandleSizeConstants SelectionHandleSize { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(25)] public virtual extern HandleSizeConstants LinkingHandleSize { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(26)] public virtual extern bool NoPrefix { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(27)] public virtual extern SelectActionConstants SelectAction { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(28)] public virtual extern bool OrthogonalDynamic { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(29)] public virtual extern bool ShowGrid { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(30)] public virtual extern bool SnapToGrid { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(31)] public virtual extern int xGrid { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(32)] public virtual extern int yGrid { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(33)] public virtual extern MousePointerConstants MousePointer { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(34)] public virtual extern short xZoom { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(35)] public virtual extern short yZoom { [MethodImpl(MethodImplOptions.InternalCall)] get; [MethodImpl(MethodImplOptions.InternalCall)] set; }
+		[DispId(36)] public virtual extern int xScroll { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+		[DispId(37)] public virtual extern int yScroll { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+		public virtual extern event _DAddFlowEvents_ClickEventHandler Click;
+		public virtual extern event _DAddFlowEvents_DblClickEventHandler DblClick;
+		public virtual extern event _DAddFlowEvents_MouseDownEventHandler MouseDown;
+		public virtual extern event _DAddFlowEvents_MouseMoveEventHandler MouseMove;
+		public virtual extern event _DAddFlowEvents_MouseUpEventHandler MouseUp;
+		public virtual extern event _DAddFlowEvents_KeyDownEventHandler KeyDown;
+		public virtual extern event _DAddFlowEvents_KeyPressEventHandler KeyPress;
+		public virtual extern event _DAddFlowEvents_KeyUpEventHandler KeyUp;
+		public virtual extern event _DAddFlowEvents_ErrorEventHandler Error;
+		public virtual extern event _DAddFlowEvents_ScrollEventHandler Scroll;
+		public virtual extern event _DAddFlowEvents_afLostFocusEventHandler afLostFocus;
+		public virtual extern event _DAddFlowEvents_afGotFocusEventHandler afGotFocus;
+		public virtual extern event _DAddFlowEvents_BeforeEditEventHandler BeforeEdit;
+		public virtual extern event _DAddFlowEvents_AfterEditEventHandler AfterEdit;
+		public virtual extern event _DAddFlowEvents_AfterAddNodeEventHandler AfterAddNode;
+		public virtual extern event _DAddFlowEvents_AfterAddLinkEventHandler AfterAddLink;
+		public virtual extern event _DAddFlowEvents_BeforeAddNodeEventHandler BeforeAddNode;
+		public virtual extern event _DAddFlowEvents_BeforeAddLinkEventHandler BeforeAddLink;
+		public virtual extern event _DAddFlowEvents_AfterResizeEventHandler AfterResize;
+		public virtual extern event _DAddFlowEvents_AfterMoveEventHandler AfterMove;
+		public virtual extern event _DAddFlowEvents_AfterStretchEventHandler AfterStretch;
+		public virtual extern event _DAddFlowEvents_AfterSelectEventHandler AfterSelect;
 		/// <summary>
 		/// Negative DispIds such as -550, -551 and -552 are the standard OLE dispatch ids for
 		/// Refresh, DoClick and AboutBox. Each method binds to the control by its DispId, so
@@ -225,6 +284,9 @@ namespace AddFlow4Lib
 	[DefaultMember("Item")]
 	public interface ILinks : IEnumerable
 	{
+		[DispId(1)]
+		int Count { get; }
+
 		[DispId(2)]
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 		void Clear();
@@ -259,6 +321,12 @@ namespace AddFlow4Lib
 	[InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
 	public interface ILinkPoints : IEnumerable
 	{
+		[DispId(1)]
+		int Count { get; }
+
+		[DispId(0), IndexerName("Item")]
+		afLinkPoint this[int Index] { [return: MarshalAs(UnmanagedType.Interface)] get; [param: MarshalAs(UnmanagedType.Interface)] set; }
+
 		[DispId(2)]
 		[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
 		void Clear();

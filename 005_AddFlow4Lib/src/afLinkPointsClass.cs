@@ -11,6 +11,10 @@ namespace AddFlow4Lib
     [ComImport, TypeLibType(TypeLibTypeFlags.FCanCreate), ClassInterface(ClassInterfaceType.None), Guid("83B0E44D-D4EE-11D4-BEDF-BAB7F1EEA455")]
     public class afLinkPointsClass : ILinkPoints, afLinkPoints, IEnumerable
     {
+        [DispId(1)]
+        public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
+        [DispId(0), IndexerName("Item")]
+        public virtual extern afLinkPoint this[int Index] { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.Interface)] get; [MethodImpl(MethodImplOptions.InternalCall)] [param: MarshalAs(UnmanagedType.Interface)] set; }
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(2)]
         public virtual extern void Clear();

@@ -12,6 +12,8 @@ namespace AddFlow4Lib
     [ComImport, ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate), DefaultMember("Item"), Guid("83B0E447-D4EE-11D4-BEDF-BAB7F1EEA455")]
     public class afLinksClass : ILinks, afLinks, IEnumerable
     {
+        [DispId(1)]
+        public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(2)]
         public virtual extern void Clear();

@@ -11,6 +11,8 @@ namespace AddFlow4Lib
     [ComImport, ClassInterface(ClassInterfaceType.None), DefaultMember("Item"), TypeLibType(TypeLibTypeFlags.FCanCreate), Guid("83B0E444-D4EE-11D4-BEDF-BAB7F1EEA455")]
     public class afNodesClass : INodes, afNodes, IEnumerable
     {
+        [DispId(1)]
+        public virtual extern int Count { [MethodImpl(MethodImplOptions.InternalCall)] get; }
         [DispId(2)]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         public virtual extern void Clear();

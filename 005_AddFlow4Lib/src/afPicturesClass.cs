@@ -19,14 +19,10 @@ namespace AddFlow4Lib
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         public virtual extern void Clear();
         /// <summary>
-        /// SpecialName keeps the raw property getter for the default member; idx is an int
-        /// position.
+        /// Default member (DispId 0); idx is an int position.
         /// </summary>
         [DispId(0)]
-        [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        [SpecialName]
-        [return: MarshalAs(UnmanagedType.Interface)]
-        public virtual extern StdPicture get__Item(int idx);
+        public virtual extern StdPicture this[int idx] { [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.Interface)] get; }
         /// <summary>
         /// Wraps the COM enumerator so the pictures can be used with foreach.
         /// </summary>
