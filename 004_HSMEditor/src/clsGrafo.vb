@@ -278,21 +278,21 @@ Friend Class clsGrafo
         ' selected, if any.
         Select Case nextLine
             Case tipoNextLine.NEXT_LINE_IS_POLYLINE
-                af.LinkStyle = AddFlow4Lib.LinkStyleConstants.LINK_POLYLINE
+                af.LinkStyle = AddFlow4Lib.LinkStyleConstants.afPolyline
                 If af.SelectedLink IsNot Nothing Then
-                    af.SelectedLink.LinkStyle() = AddFlow4Lib.LinkStyleConstants.LINK_POLYLINE
+                    af.SelectedLink.LinkStyle() = AddFlow4Lib.LinkStyleConstants.afPolyline
                 End If
 
             Case tipoNextLine.NEXT_LINE_IS_CURVE
-                af.LinkStyle = AddFlow4Lib.LinkStyleConstants.LINK_ROUNDED_SQUARES
+                af.LinkStyle = AddFlow4Lib.LinkStyleConstants.afSpline
                 If af.SelectedLink IsNot Nothing Then
-                    af.SelectedLink.LinkStyle() = AddFlow4Lib.LinkStyleConstants.LINK_ROUNDED_SQUARES
+                    af.SelectedLink.LinkStyle() = AddFlow4Lib.LinkStyleConstants.afSpline
                 End If
 
             Case tipoNextLine.NEXT_LINE_IS_BEZIER
-                af.LinkStyle = AddFlow4Lib.LinkStyleConstants.LINK_BEZIER
+                af.LinkStyle = AddFlow4Lib.LinkStyleConstants.afBezier
                 If af.SelectedLink IsNot Nothing Then
-                    af.SelectedLink.LinkStyle() = AddFlow4Lib.LinkStyleConstants.LINK_BEZIER
+                    af.SelectedLink.LinkStyle() = AddFlow4Lib.LinkStyleConstants.afBezier
                 End If
         End Select
         undRed.StoreGraphChanges()
@@ -312,31 +312,31 @@ Friend Class clsGrafo
 
         'seleccionamos el estilo por defecto
         With af
-            .LinkStyle = AddFlow4Lib.LinkStyleConstants.LINK_ROUNDED_SQUARES
+            .LinkStyle = AddFlow4Lib.LinkStyleConstants.afSpline
 
             'diagramas lógicos
             .LogicalOnly = True
 
             'juego de propiedades
             .CanReflexLink = True
-            .Alignment = AddFlow4Lib.AlignmentConstants.ALIGNMENT_AT_CENTER '= 0
-            .ArrowDst = AddFlow4Lib.ArrowConstants.ARROW_ARROW
+            .Alignment = AddFlow4Lib.AlignmentConstants.afLeftJustifyTOP '= 0
+            .ArrowDst = AddFlow4Lib.ArrowConstants.afFilledArrow30
             .BackColor = System.Drawing.SystemColors.Window
             .AutoSize = False
             .CtlForeColor = System.Drawing.ColorTranslator.FromOle(0)
             .DrawColor = System.Drawing.ColorTranslator.FromOle(&HFF0000) 'azul
             .DrawWidth = 0
-            .Shape = AddFlow4Lib.ShapeConstants.SHAPE_FILLED_ROUNDED_RECTANGLE
+            .Shape = AddFlow4Lib.ShapeConstants.afRoundRect
             .Transparent = True
-            .Ellipsis = AddFlow4Lib.EllipsisConstants.ELLIPSIS_END
-            .SelectionHandleSize = AddFlow4Lib.HandleSizeConstants.HandleLarge
-            .LinkingHandleSize = AddFlow4Lib.HandleSizeConstants.HandleLarge
+            .Ellipsis = AddFlow4Lib.EllipsisConstants.afEllipsisEnd
+            .SelectionHandleSize = AddFlow4Lib.HandleSizeConstants.afLargeSize
+            .LinkingHandleSize = AddFlow4Lib.HandleSizeConstants.afLargeSize
             .NoPrefix = True
-            .SelectAction = AddFlow4Lib.SelectActionConstants.SELECT_ACTION_SELECT 'permitimos que se borren nodes y flechas
+            .SelectAction = AddFlow4Lib.SelectActionConstants.afSelectItems 'permitimos que se borren nodes y flechas
             .OrthogonalDynamic = True
 
-            .CtlEditMode = AddFlow4Lib.EditModeConstants.ADDFLOW_EDITMODE_NODE
-            .CtlShowPropertyPages = AddFlow4Lib.ShowPropertyPagesConstants.ShowTab_Nothing
+            .CtlEditMode = AddFlow4Lib.EditModeConstants.afEditNone
+            .CtlShowPropertyPages = AddFlow4Lib.ShowPropertyPagesConstants.afShowNone
         End With
 
         'asignamos el nodo que representa al grafo
@@ -528,14 +528,14 @@ Friend Class clsGrafo
         af.Repaint = False
 
         Select Case af.LastUserAction
-            Case AddFlow4Lib.UserActionConstants.ADDFLOW_UA_NOTHING
+            Case AddFlow4Lib.UserActionConstants.afNoUserAction
                 ' With no user action, wasOk is False, so the changed flag is cleared and no
                 ' validation runs.
                 wasOk = False
 
-            Case AddFlow4Lib.UserActionConstants.ADDFLOW_UA_KEYDOWN
+            Case AddFlow4Lib.UserActionConstants.afNodeDragging
 
-            Case AddFlow4Lib.UserActionConstants.ADDFLOW_UA_LINK_CREATED
+            Case AddFlow4Lib.UserActionConstants.afLinkCreation
                 clSel = af.SelectedLink
 
                 'analizamos simultaneamente la pertenencia a "links"
@@ -639,13 +639,13 @@ Friend Class clsGrafo
                     End If
                 End If
 
-            Case AddFlow4Lib.UserActionConstants.ADDFLOW_UA_NODE_CREATED 'se estan insertando "nodes"
+            Case AddFlow4Lib.UserActionConstants.afNodeCreation 'se estan insertando "nodes"
                 If nd.CanHaveTransitions(af.SelectedNode) Then
                     lk.UpdateAllLinkLabels()
                 ElseIf nd.IsATransition(af.SelectedNode) Then
                 End If
 
-            Case AddFlow4Lib.UserActionConstants.ADDFLOW_UA_NODE_RESIZED
+            Case AddFlow4Lib.UserActionConstants.afNodeResizing
                 If nd.CanHaveTransitions(af.SelectedNode) Then
                     lk.UpdateAllLinkLabels()
                 End If
@@ -653,11 +653,11 @@ Friend Class clsGrafo
                 'hacemos que nunca me tape una caja con la otra
                 SendTopLittleNode()
 
-            Case AddFlow4Lib.UserActionConstants.ADDFLOW_UA_LINK_MODIFIED
+            Case AddFlow4Lib.UserActionConstants.afLinkStretching
                 lk.TidyExtraPoints(af.SelectedLink)
                 lk.UpdateLinkLabel(af.SelectedLink)
 
-            Case AddFlow4Lib.UserActionConstants.ADDFLOW_UA_BLOCK_DRAWED
+            Case AddFlow4Lib.UserActionConstants.afSelection
                 If nextNodeIs = tipoNextNodo.NEXT_NODO_IS_NOTHING Then
                     'desaparece el bloque insertado inicialmente
                     wasOk = False
@@ -694,7 +694,7 @@ Friend Class clsGrafo
         ' the control to text editing.
         If af.SelectedNode IsNot Nothing Then
             af.CanDrawLink() = nd.CanHaveTransitions(af.SelectedNode)
-            af.CtlEditMode() = IIf(af.SelectedNode.Logical, AddFlow4Lib.EditModeConstants.ADDFLOW_EDITMODE_NODE, AddFlow4Lib.EditModeConstants.ADDFLOW_EDITMODE_TEXT)
+            af.CtlEditMode() = IIf(af.SelectedNode.Logical, AddFlow4Lib.EditModeConstants.afEditNone, AddFlow4Lib.EditModeConstants.afEditMouseClick)
         End If
 
         If wasOk Then

@@ -11,9 +11,9 @@ Friend Class clsInstanceControl
     ''' <summary>
     ''' Valid indexes run from 1 to numInstances.
     ''' </summary>
-    Default Public ReadOnly Property frmInstances(ByVal index As Integer) As frmDoc
+    Default Public ReadOnly Property Instance(ByVal index As Integer) As frmDoc
         Get
-            frmInstances = frmInst(index)
+            Instance = frmInst(index)
         End Get
     End Property
 

@@ -381,36 +381,36 @@ SelectionSort_Err:
 		'color the parts of the syntax
 		'SetColor/SetFontStyle have to be called by hand
 		'each and everytime you change the Font color or bold, italic, underline status
-		cMax.SetColor(CodeMax.cmColorItem.cmClrBookmark, Convert.ToUInt32(c(0).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrBookmarkBk, Convert.ToUInt32(c(0).Back))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrCommentBk, Convert.ToUInt32(c(1).Back))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrComment, Convert.ToUInt32(c(1).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrHDividerLines, Convert.ToUInt32(c(2).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrVDividerLines, Convert.ToUInt32(c(3).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrHighlightedLine, Convert.ToUInt32(c(4).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrKeyword, Convert.ToUInt32(c(5).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrKeywordBk, Convert.ToUInt32(c(5).Back))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrLeftMargin, Convert.ToUInt32(c(6).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrLineNumber, Convert.ToUInt32(c(7).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrLineNumberBk, Convert.ToUInt32(c(7).Back))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrNumber, Convert.ToUInt32(c(8).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrNumberBk, Convert.ToUInt32(c(8).Back))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrOperator, Convert.ToUInt32(c(9).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrOperatorBk, Convert.ToUInt32(c(9).Back))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrScopeKeyword, Convert.ToUInt32(c(10).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrScopeKeywordBk, Convert.ToUInt32(c(10).Back))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrString, Convert.ToUInt32(c(11).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrStringBk, Convert.ToUInt32(c(11).Back))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrTagElementName, Convert.ToUInt32(c(12).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrTagElementNameBk, Convert.ToUInt32(c(12).Back))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrTagEntity, Convert.ToUInt32(c(13).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrTagEntityBk, Convert.ToUInt32(c(13).Back))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrTagAttributeName, Convert.ToUInt32(c(14).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrTagAttributeNameBk, Convert.ToUInt32(c(14).Back))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrTagText, Convert.ToUInt32(c(15).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrTagTextBk, Convert.ToUInt32(c(15).Back))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrText, Convert.ToUInt32(c(16).Fore))
-		cMax.SetColor(CodeMax.cmColorItem.cmClrTextBk, Convert.ToUInt32(c(16).Back))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrBookmark, CUInt(c(0).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrBookmarkBk, CUInt(c(0).Back And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrCommentBk, CUInt(c(1).Back And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrComment, CUInt(c(1).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrHDividerLines, CUInt(c(2).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrVDividerLines, CUInt(c(3).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrHighlightedLine, CUInt(c(4).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrKeyword, CUInt(c(5).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrKeywordBk, CUInt(c(5).Back And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrLeftMargin, CUInt(c(6).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrLineNumber, CUInt(c(7).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrLineNumberBk, CUInt(c(7).Back And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrNumber, CUInt(c(8).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrNumberBk, CUInt(c(8).Back And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrOperator, CUInt(c(9).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrOperatorBk, CUInt(c(9).Back And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrScopeKeyword, CUInt(c(10).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrScopeKeywordBk, CUInt(c(10).Back And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrString, CUInt(c(11).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrStringBk, CUInt(c(11).Back And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrTagElementName, CUInt(c(12).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrTagElementNameBk, CUInt(c(12).Back And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrTagEntity, CUInt(c(13).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrTagEntityBk, CUInt(c(13).Back And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrTagAttributeName, CUInt(c(14).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrTagAttributeNameBk, CUInt(c(14).Back And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrTagText, CUInt(c(15).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrTagTextBk, CUInt(c(15).Back And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrText, CUInt(c(16).Fore And &HFFFFFFFFL))
+		cMax.SetColor(CodeMax.cmColorItem.cmClrTextBk, CUInt(c(16).Back And &HFFFFFFFFL))
 
 		'set the Font style
 		cMax.SetFontStyle(CodeMax.cmFontStyleItem.cmStyComment, CType(c(1).Font, CodeMax.cmFontStyle))
@@ -427,5 +427,31 @@ SelectionSort_Err:
 		cMax.SetFontStyle(CodeMax.cmFontStyleItem.cmStyNumber, CType(c(8).Font, CodeMax.cmFontStyle))
 		cMax.SetFontStyle(CodeMax.cmFontStyleItem.cmStyText, CType(c(16).Font, CodeMax.cmFontStyle))
 
+	End Sub
+
+	''' <summary>
+	''' The inverse of GetConfig: reads the options the user may have changed in the editor back
+	''' into the persistent fields.
+	''' </summary>
+	Public Sub SetConfig(ByRef cMax As AxCodeMax.AxCodeMax)
+		displayWhiteSpace = cMax.DisplayWhitespace
+		fontName = cMax.Font.Name
+		fontSize = CShort(cMax.Font.Size)
+		autoIndentMode = CShort(cMax.AutoIndentMode)
+		tabSize = CShort(cMax.TabSize)
+		expandTabs = cMax.ExpandTabs
+		normalizeCase = cMax.NormalizeCase
+		smoothScrolling = cMax.SmoothScrolling
+		displayLeftMargin = cMax.DisplayLeftMargin
+		lineToolTips = cMax.LineToolTips
+		enableDragDrop = cMax.EnableDragDrop
+		enableColumnSel = cMax.EnableColumnSel
+		overtypeCaret = cMax.OvertypeCaret
+		colorSyntax = cMax.ColorSyntax
+		hScrollVisible = cMax.HScrollVisible
+		vScrollVisible = cMax.VScrollVisible
+		enableHSplitter = cMax.EnableHSplitter
+		enableVSplitter = cMax.EnableVSplitter
+		lineNumbering = cMax.LineNumbering
 	End Sub
 End Class

@@ -138,6 +138,7 @@ nextErr:
         ' The undo files are cleaned while g is still set; releasing g first would make this call
         ' fail.
         mainFrm.DisableButtons() ' Disable frmMain buttons for this child
+        clsInstanceControl.RemoveInstances(Me)
         g.CleanUndoFiles() ' Delete all temp files
         g = Nothing
     End Sub
@@ -324,7 +325,7 @@ nextErr:
 	End Sub
 	
 	Public Sub mnuFileExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileExit.Click
-		mnuFileExit_Click(eventSender, eventArgs)
+		mainFrm.mnuFileExit_Click(eventSender, eventArgs)
 	End Sub
 	
 	Public Sub mnuFileNew_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuFileNew.Popup
@@ -449,7 +450,7 @@ nextErr:
 		mnuViewZoomValue(value).Checked = True
 		
 		With AddFlow1
-			.SelectAction = 0
+			.SelectAction = AddFlow4Lib.SelectActionConstants.afSelectItems
 			.MousePointer = 0
             Select Case value
                 Case 0 ' 150%
@@ -517,7 +518,7 @@ nextErr:
 	
 	
 	Private Sub mnuFileClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileClose.Click
-		Finalize()
+		Close()
 	End Sub
 
     Private Sub frmDoc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -28,7 +28,7 @@ Friend Class frmLib_LinkInstance
 		
 		mainFrm.FileOpen_Renamed(sFile)
 		
-		ShowWindow(Me.Handle.ToInt32, SW_NORMAL)
+		ShowWindow(Me.Handle.ToInt32, SW_SHOWNORMAL)
 		' Making the window topmost and then not topmost raises it without leaving it pinned above
 		' other windows.
 		SetWindowPos(Me.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, 67)

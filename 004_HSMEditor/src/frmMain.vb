@@ -181,7 +181,7 @@ Friend Class frmMain
         FileOpen_Renamed = True
     End Function
 
-    Public Function IsThisAValidFile(ByRef file As String) As Boolean
+    Public Shared Function IsThisAValidFile(ByRef file As String) As Boolean
         ' Right(file, 4) keeps the last four characters; for "x.hsm" that is ".hsm", which UCase
         ' makes ".HSM". "And" does not short-circuit, so FileExist runs even when the extension
         ' does not match.

@@ -24,6 +24,12 @@ Friend Class frmPropGraph
 			End If
 		End If
 		InitializeComponent()
+		' F2 in a code editor opens the name repository.
+		AddHandler txtInicializacion.KeyDownEvent, Function(sender, e) txtInicializacion_KeyDown(e.control, e.keyCode, e.shift)
+		AddHandler txtBeforeAction.KeyDownEvent, Function(sender, e) txtBeforeAction_KeyDown(e.control, e.keyCode, e.shift)
+		AddHandler txtDefault.KeyDownEvent, Function(sender, e) txtDefault_KeyDown(e.control, e.keyCode, e.shift)
+		AddHandler txtAfterAction.KeyDownEvent, Function(sender, e) txtAfterAction_KeyDown(e.control, e.keyCode, e.shift)
+		AddHandler txtFinalAction.KeyDownEvent, Function(sender, e) txtFinalAction_KeyDown(e.control, e.keyCode, e.shift)
 	End Sub
 	Public Shared Property DefInstance() As frmPropGraph
 		Get

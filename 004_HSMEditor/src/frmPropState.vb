@@ -23,6 +23,11 @@ Partial Friend Class frmPropState
 		End If
 		'This call is required by the Windows Form Designer.
 		InitializeComponent()
+		' F2 in a code editor opens the name repository.
+		AddHandler txtAccionInput.KeyDownEvent, Function(sender, e) txtAccionInput_KeyDown(e.control, e.keyCode, e.shift)
+		AddHandler txtAccionMoore.KeyDownEvent, Function(sender, e) txtAccionMoore_KeyDown(e.control, e.keyCode, e.shift)
+		AddHandler txtAccionOutput.KeyDownEvent, Function(sender, e) txtAccionOutput_KeyDown(e.control, e.keyCode, e.shift)
+		AddHandler txtAccionElse.KeyDownEvent, Function(sender, e) txtAccionElse_KeyDown(e.control, e.keyCode, e.shift)
 	End Sub
 
 #Region "Upgrade Support "
@@ -208,16 +213,16 @@ Partial Friend Class frmPropState
             txtNombre.BackColor = System.Drawing.ColorTranslator.FromOle(&HF0FFFF)
 
             txtAccionInput.ReadOnly = True
-            txtAccionInput.SetColor(CodeMax.cmColorItem.CM_COLORITEM_BKGROUND, &HF0FFFF)
+            txtAccionInput.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HF0FFFF))
 
             txtAccionMoore.ReadOnly = True
-            txtAccionMoore.SetColor(CodeMax.cmColorItem.CM_COLORITEM_BKGROUND, &HF0FFFF)
+            txtAccionMoore.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HF0FFFF))
 
             txtAccionOutput.ReadOnly = True
-            txtAccionOutput.SetColor(CodeMax.cmColorItem.CM_COLORITEM_BKGROUND, &HF0FFFF)
+            txtAccionOutput.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HF0FFFF))
 
             txtAccionElse.ReadOnly = True
-            txtAccionElse.SetColor(CodeMax.cmColorItem.CM_COLORITEM_BKGROUND, &HF0FFFF)
+            txtAccionElse.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HF0FFFF))
 
             chkGenFunctionIsIn.Enabled = False
             chkGenFunctionGoto.Enabled = False
@@ -230,16 +235,16 @@ Partial Friend Class frmPropState
             txtNombre.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)
 
             txtAccionMoore.ReadOnly = False
-            txtAccionMoore.SetColor(CodeMax.cmColorItem.CM_COLORITEM_BKGROUND, &HFFFFFF)
+            txtAccionMoore.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HFFFFFF))
 
             txtAccionInput.ReadOnly = False
-            txtAccionInput.SetColor(CodeMax.cmColorItem.CM_COLORITEM_BKGROUND, &HFFFFFF)
+            txtAccionInput.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HFFFFFF))
 
             txtAccionElse.ReadOnly = False
-            txtAccionElse.SetColor(CodeMax.cmColorItem.CM_COLORITEM_BKGROUND, &HFFFFFF)
+            txtAccionElse.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HFFFFFF))
 
             txtAccionOutput.ReadOnly = False
-            txtAccionOutput.SetColor(CodeMax.cmColorItem.CM_COLORITEM_BKGROUND, &HFFFFFF)
+            txtAccionOutput.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HFFFFFF))
 
             chkGenFunctionIsIn.Enabled = True
             chkGenFunctionGoto.Enabled = True

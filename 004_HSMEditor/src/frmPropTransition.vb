@@ -24,6 +24,9 @@ Friend Class frmPropTransition
 		End If
 		'This call is required by the Windows Form Designer.
 		InitializeComponent()
+		' F2 in a code editor opens the name repository.
+		AddHandler txtCondicion.KeyDownEvent, Function(sender, e) txtCondicion_KeyDown(e.control, e.keyCode, e.shift)
+		AddHandler txtAccion.KeyDownEvent, Function(sender, e) txtAccion_KeyDown(e.control, e.keyCode, e.shift)
 	End Sub
 	
 	Private Shared m_vb6FormDefInstance As frmPropTransition

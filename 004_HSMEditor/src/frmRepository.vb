@@ -79,11 +79,11 @@ Friend Class frmRepository
 					' container's container instead of the editor itself.
 					Select Case frmDeep
 						Case 1
-							Me.Left = VB6.TwipsToPixelsX(.container.Left)
-							Me.Top = VB6.TwipsToPixelsY(.container.top)
+							Me.Left = VB6.TwipsToPixelsX(.Parent.Left)
+							Me.Top = VB6.TwipsToPixelsY(.Parent.top)
 						Case 2
-							Me.Left = VB6.TwipsToPixelsX(.container.container.Left)
-							Me.Top = VB6.TwipsToPixelsY(.container.container.top)
+							Me.Left = VB6.TwipsToPixelsX(.Parent.Parent.Left)
+							Me.Top = VB6.TwipsToPixelsY(.Parent.Parent.top)
 						Case Else
 							Me.Left = VB6.TwipsToPixelsX(.Left)
 							Me.Top = VB6.TwipsToPixelsY(.top)

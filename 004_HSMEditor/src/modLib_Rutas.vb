@@ -88,11 +88,11 @@ Module modLib_Rutas
 		Dim iP1, iP2 As Integer
 		Dim sTmp As String
 		
-		iP1 = InStrRev(sPathFile, "\")
+		iP1 = Math.Max(InStrRev(sPathFile, "\"), InStrRev(sPathFile, "/"))
 		iP2 = InStrRev(sPathFile, ".")
 		sTmp = Right(sPathFile, Len(sPathFile) - iP1)
 		
-		' A dot only counts as an extension if it follows the last backslash. E.g. "c:\d\f.hsm"
+		' A dot only counts as an extension if it follows the last backslash (or slash). E.g. "c:\d\f.hsm"
 		' has iP1 5 and iP2 7, so Left("f.hsm", 1) gives "f"; "c:\v.1\f" gives "f".
 		If iP2 > iP1 Then
 			FileSinRutaNiExtension = Left(sTmp, iP2 - iP1 - 1)
@@ -112,8 +112,8 @@ Module modLib_Rutas
 	'---------------------------------------------------------------------------------------
 	Public Function FileSinRuta(ByRef sPathFile As String) As String
 		
-		' Without a backslash InStrRev is zero and the whole string is returned.
-		FileSinRuta = Right(sPathFile, Len(sPathFile) - InStrRev(sPathFile, "\"))
+		' Without a backslash or slash the whole string is returned.
+		FileSinRuta = Right(sPathFile, Len(sPathFile) - Math.Max(InStrRev(sPathFile, "\"), InStrRev(sPathFile, "/")))
 		
 	End Function
 	
@@ -127,7 +127,7 @@ Module modLib_Rutas
 	'---------------------------------------------------------------------------------------
 	Public Function RutaSinFile(ByRef sPathFile As String) As String
 		
-		Dim w As Integer : w = InStrRev(sPathFile, "\")
+		Dim w As Integer : w = Math.Max(InStrRev(sPathFile, "\"), InStrRev(sPathFile, "/"))
 		' A backslash within the first four characters of a drive path is kept so the root stays
 		' "c:\". E.g. "c:\f.txt" gives "c:\", "c:\d\f" gives "c:\d", "d\f" gives "d", and a name
 		' without a backslash gives "".
@@ -176,7 +176,7 @@ Module modLib_Rutas
 	'---------------------------------------------------------------------------------------
 	Public Function FileConRuta(ByRef sPathFile As String) As String
 		
-		If InStr(sPathFile, ":\") Or Left(sPathFile, 1) = "\" Then
+		If InStr(sPathFile, ":\") Or Left(sPathFile, 1) = "\" Or Left(sPathFile, 1) = "/" Then
 			
 			'the path is absolut. Nothing to do
 			FileConRuta = sPathFile

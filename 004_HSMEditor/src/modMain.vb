@@ -22,6 +22,7 @@ Module modMain
             Case clsCmdLine.tipoCmdLineActionList.CLAL_OPEN_FILE
                 mainFrm = New frmMain
                 mainFrm.InitMainFrm(co.fileToOpen, False)
+                System.Windows.Forms.Application.Run(mainFrm)
 
             Case clsCmdLine.tipoCmdLineActionList.CLAL_OPEN_FILE_IN_PREV_INSTANCE
                 ' The parentheses pass fileToOpen by value. End then stops this process without
