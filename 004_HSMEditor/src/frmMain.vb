@@ -82,6 +82,14 @@ Friend Class frmMain
 
     End Sub
 
+    Private Sub frmMain_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        ' Restores the bounds that frmMain_Closed saved in twips; the current ones are the defaults.
+        Left = VB6.TwipsToPixelsX(CDbl(GetSetting(Assembly.GetExecutingAssembly.GetName.Name, "Settings", "MainLeft", CStr(VB6.PixelsToTwipsX(Left)))))
+        Top = VB6.TwipsToPixelsY(CDbl(GetSetting(Assembly.GetExecutingAssembly.GetName.Name, "Settings", "MainTop", CStr(VB6.PixelsToTwipsY(Top)))))
+        Width = VB6.TwipsToPixelsX(CDbl(GetSetting(Assembly.GetExecutingAssembly.GetName.Name, "Settings", "MainWidth", CStr(VB6.PixelsToTwipsX(Width)))))
+        Height = VB6.TwipsToPixelsY(CDbl(GetSetting(Assembly.GetExecutingAssembly.GetName.Name, "Settings", "MainHeight", CStr(VB6.PixelsToTwipsY(Height)))))
+    End Sub
+
 	''' <summary>
 	''' Popup handlers forward to the matching Click handler.
 	''' </summary>
@@ -242,6 +250,52 @@ Friend Class frmMain
         End If
 
     End Function
+    ''' <summary>
+    ''' Shows a document's button configuration on the toolbar; an unchanged configuration leaves
+    ''' the toolbar as it is.
+    ''' </summary>
+    Public Sub SetButtons(ByRef btnConf As typeButtonsConf)
+        Dim nodeKeys() As String = {"poi", "sta", "prc", "ini", "inh", "and", "lbl", "rem"}
+        Dim lineKeys() As String = {"lin", "cur", "bez"}
+        Dim i As Integer
+
+        If Not ButtonsConfChanged(btnConf) Then Exit Sub
+        With Toolbar1.Buttons
+            .Item("sav").Enabled = btnConf.ena_sav
+            .Item("pri").Enabled = btnConf.ena_pri
+            .Item("pre").Enabled = btnConf.ena_pre
+            .Item("cut").Enabled = btnConf.ena_cut
+            .Item("cop").Enabled = btnConf.ena_cop
+            .Item("pas").Enabled = btnConf.ena_pas
+            .Item("fin").Enabled = btnConf.ena_fin
+            .Item("und").Enabled = btnConf.ena_und
+            .Item("rdo").Enabled = btnConf.ena_rdo
+            ' The drawing buttons follow ena_edit; a locked diagram shows the "loc" image.
+            For i = 0 To UBound(nodeKeys)
+                .Item(nodeKeys(i)).Enabled = btnConf.ena_edit
+                .Item(nodeKeys(i)).Value = IIf(btnConf.nextNode = i, ValueConstants.tbrPressed, ValueConstants.tbrUnpressed)
+            Next
+            For i = 0 To UBound(lineKeys)
+                .Item(lineKeys(i)).Enabled = btnConf.ena_edit
+                .Item(lineKeys(i)).Value = IIf(btnConf.nextLine = i, ValueConstants.tbrPressed, ValueConstants.tbrUnpressed)
+            Next
+            .Item("loc").Enabled = True
+            .Item("loc").Image = IIf(btnConf.ena_edit, "unl", "loc")
+            .Item("val").Enabled = True
+            .Item("val").Value = IIf(btnConf.sel_val, ValueConstants.tbrPressed, ValueConstants.tbrUnpressed)
+        End With
+    End Sub
+    ''' <summary>
+    ''' Disables the document buttons when a document closes; the next SetButtons shows them again.
+    ''' </summary>
+    Public Sub DisableButtons()
+        Dim keys() As String = {"sav", "pri", "pre", "cut", "cop", "pas", "fin", "und", "rdo", "poi", "sta", "prc", "ini", "inh", "and", "lbl", "rem", "cur", "bez", "lin", "loc", "val"}
+        Dim i As Integer
+        For i = 0 To UBound(keys)
+            Toolbar1.Buttons.Item(keys(i)).Enabled = False
+        Next
+        h = New typeButtonsConf
+    End Sub
     Public Sub SetStatusBar(ByRef sState As String, ByRef sDbg As String)
         With StatusBar1
             ' The status bar panels are looked up by the keys "sta" and "dbg".
