@@ -123,6 +123,8 @@ Friend Class clsLib_OptCMax
            ' 255 characters before the call.
            lpReturnedString = New String(Chr(0), 255)
 
+           ' Mono's string marshalling for Declare fails on Nothing; "" means the same to the API.
+           If sDefault Is Nothing Then sDefault = ""
            lpRetValue = GetPrivateProfileString(sSection, sKeyName, sDefault, lpReturnedString, Len(lpReturnedString), sFilename)
            ' The API returns the number of characters copied, so Left drops the null padding. A
            ' value longer than the buffer comes back cut short.
