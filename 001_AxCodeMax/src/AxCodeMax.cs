@@ -11,7 +11,7 @@ namespace AxCodeMax{
 		System.ComponentModel.DefaultProperty("ColorSyntax"),
 		System.ComponentModel.DefaultEvent("HScroll")
 	]
-	public class AxCodeMax : System.Windows.Forms.AxHost{
+	public class AxCodeMax : ActiveX.AxHost{
 		/// <summary>
 		/// The typed COM interface of the hosted control. AttachInterfaces assigns it. A failed
 		/// cast leaves it null, so later calls throw instead of failing inside COM.
@@ -26,7 +26,7 @@ namespace AxCodeMax{
 		/// The connection point registration for the event sink. DetachSink disconnects it. It
 		/// stays null if CreateSink failed before assigning it.
 		/// </summary>
-		private System.Windows.Forms.AxHost.ConnectionPointCookie cookie;
+		private ActiveX.AxHost.ConnectionPointCookie cookie;
 
 		/// <summary>
 		/// The GUID string must match the class ID attribute above. AxHost creates the control from
@@ -35,7 +35,7 @@ namespace AxCodeMax{
 		public AxCodeMax() : base("ecedb941-ac41-11d2-ab20-000000000000") {
 			// Lets the designer's About command reach the control's own AboutBox method. That call
 			// throws if the control has not been created yet.
-			SetAboutBoxDelegate(new System.Windows.Forms.AxHost.AboutBoxDelegate(this.AboutBox));
+			SetAboutBoxDelegate(new ActiveX.AxHost.AboutBoxDelegate(this.AboutBox));
 		}
 		#region Component Properties
 
@@ -54,7 +54,7 @@ namespace AxCodeMax{
 			// properties as valid. Otherwise it returns the value kept by the base class.
 			get {
 				if ((ocx != null) && PropsValid())
-					return System.Windows.Forms.AxHost.GetFontFromIFont(this.ocx.Font) ;
+					return ActiveX.AxHost.GetFontFromIFont(this.ocx.Font) ;
 				else
 					return base.Font;
 			}
@@ -63,7 +63,7 @@ namespace AxCodeMax{
 				// returned by the getter. It is not pushed to the control later by this setter.
 				base.Font = value;
 				if (ocx != null)
-					ocx.Font = (stdole.IFontDisp)System.Windows.Forms.AxHost.GetIFontFromFont(value);
+					ocx.Font = (stdole.IFontDisp)ActiveX.AxHost.GetIFontFromFont(value);
 			}
 		}
 
@@ -1226,7 +1226,7 @@ namespace AxCodeMax{
 			uint retVal =  (uint)this.ocx.GetColor(lColorItem);
 			// Converts the control's OLE color to a managed color. For example, 0x000000FF becomes
 			// red, because OLE colors store the red byte lowest.
-			return System.Windows.Forms.AxHost.GetColorFromOleColor(retVal);
+			return ActiveX.AxHost.GetColorFromOleColor(retVal);
 		}
 
 		public virtual void OpenFile(string strFileName){
@@ -1429,7 +1429,7 @@ namespace AxCodeMax{
 				// The multicaster keeps a reference to this wrapper. It is created before the
 				// cookie because the connection point needs the sink object.
 				eventMulticaster = new AxCodeMaxEventMulticaster(this);
-				cookie = new System.Windows.Forms.AxHost.ConnectionPointCookie(ocx, eventMulticaster, typeof(CodeMax.ICodeMaxEvents));
+				cookie = new ActiveX.AxHost.ConnectionPointCookie(ocx, eventMulticaster, typeof(CodeMax.ICodeMaxEvents));
 			}
 			catch(System.Exception ){
 			}

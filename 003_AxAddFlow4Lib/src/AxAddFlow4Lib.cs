@@ -167,6 +167,111 @@ namespace AxAddFlow4Lib
     }
     
     /// <summary>
+    ///    <para>Occurs when the user presses a mouse button. x and y are the mouse position
+    ///       in the control.</para>
+    /// </summary>
+    public class _DAddFlowEvents_MouseDownEvent
+    {
+        
+        public short button;
+        
+        public short shift;
+        
+        public int x;
+        
+        public int y;
+        
+        public _DAddFlowEvents_MouseDownEvent(short button, short shift, int x, int y)
+        {
+            this.button = button;
+            this.shift = shift;
+            this.x = x;
+            this.y = y;
+        }
+    }
+    
+    /// <summary>
+    ///    <para>Occurs when the user moves the mouse. x and y are the mouse position
+    ///       in the control.</para>
+    /// </summary>
+    public class _DAddFlowEvents_MouseMoveEvent
+    {
+        
+        public short button;
+        
+        public short shift;
+        
+        public int x;
+        
+        public int y;
+        
+        public _DAddFlowEvents_MouseMoveEvent(short button, short shift, int x, int y)
+        {
+            this.button = button;
+            this.shift = shift;
+            this.x = x;
+            this.y = y;
+        }
+    }
+    
+    /// <summary>
+    ///    <para>Occurs when the user releases a mouse button. x and y are the mouse position
+    ///       in the control.</para>
+    /// </summary>
+    public class _DAddFlowEvents_MouseUpEvent
+    {
+        
+        public short button;
+        
+        public short shift;
+        
+        public int x;
+        
+        public int y;
+        
+        public _DAddFlowEvents_MouseUpEvent(short button, short shift, int x, int y)
+        {
+            this.button = button;
+            this.shift = shift;
+            this.x = x;
+            this.y = y;
+        }
+    }
+    
+    /// <summary>
+    ///    <para>Occurs when the control reports an error. A handler can change the description
+    ///       and set cancelDisplay to keep the control from showing it.</para>
+    /// </summary>
+    public class _DAddFlowEvents_ErrorEvent
+    {
+        
+        public short number;
+        
+        public string description;
+        
+        public int scode;
+        
+        public string source;
+        
+        public string helpFile;
+        
+        public int helpContext;
+        
+        public bool cancelDisplay;
+        
+        public _DAddFlowEvents_ErrorEvent(short number, string description, int scode, string source, string helpFile, int helpContext, bool cancelDisplay)
+        {
+            this.number = number;
+            this.description = description;
+            this.scode = scode;
+            this.source = source;
+            this.helpFile = helpFile;
+            this.helpContext = helpContext;
+            this.cancelDisplay = cancelDisplay;
+        }
+    }
+    
+    /// <summary>
     ///     A Wrapper class for the control (so that we get the nice events)
     /// </summary>
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]

@@ -71,6 +71,27 @@ Partial Class frmMain
         Me.Toolbar1.Size = New System.Drawing.Size(458, 28)
         Me.Toolbar1.TabIndex = 0
         '
+        'Toolbar buttons, status bar panels and images: they lived only in the controls' OcxState
+        'data. The images are blank placeholders; each button shows its key as a caption.
+        '
+        Me.ImageList.ListImages.Add(, "loc", New System.Drawing.Bitmap(16, 16))
+        Me.ImageList.ListImages.Add(, "unl", New System.Drawing.Bitmap(16, 16))
+        Me.Toolbar1.ImageList = Me.ImageList
+        For Each sButton As String In New String() {"new:New", "ope:Open", "sav:Save", "|", "pri:Print", "pre:Preview", "|", "cut:Cut", "cop:Copy", "pas:Paste", "fin:Find", "und:Undo", "rdo:Redo", "|", "red:Redraw", "fon:Font", "enl:Enlarge", "|", _
+                "poi:Pointer", "sta:State", "prc:Process", "ini:Initial", "inh:Initial with history", "and:AND", "lbl:Label", "rem:Remark", "|", "cur:Curve", "bez:Bezier", "lin:Polyline", "|", "loc:Lock/Unlock", "val:Validate"}
+            If sButton = "|" Then
+                Me.Toolbar1.Buttons.Add(, , , MSComctlLib.ButtonStyleConstants.tbrSeparator)
+            Else
+                Dim sKey As String = Microsoft.VisualBasic.Left(sButton, 3)
+                With Me.Toolbar1.Buttons.Add(, sKey, sKey, IIf(InStr("poi sta prc ini inh and lbl rem cur bez lin", sKey) > 0, MSComctlLib.ButtonStyleConstants.tbrButtonGroup, IIf(sKey = "val", MSComctlLib.ButtonStyleConstants.tbrCheck, MSComctlLib.ButtonStyleConstants.tbrDefault)))
+                    .ToolTipText = Mid(sButton, 5)
+                End With
+            End If
+        Next
+        Me.Toolbar1.Buttons.Item("loc").Image = "unl"
+        Me.StatusBar1.Panels.Add(, "sta").AutoSize = MSComctlLib.SbrAutoSizeConstants.sbrSpring
+        Me.StatusBar1.Panels.Add(, "dbg")
+        '
         'mnuFileMRU
         '
         Me.mnuFileMRU.SetIndex(Me._mnuFileMRU_0, CType(0, Short))
