@@ -26,6 +26,7 @@ namespace AxMSComctlLib
             this.inner = inner;
             inner.Dock = DockStyle.Top;
             inner.SizeChanged += (s, e) => Height = inner.Height;
+            inner.Resize += (s, e) => inner.Invalidate(); // Mono repaints re-laid-out buttons only on hover
             Controls.Add(inner);
         }
 
