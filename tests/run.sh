@@ -6,7 +6,10 @@ cd "$(dirname "$0")/.."
 dotnet build HSMEditor.slnx -nologo -v q || exit 1
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 export MONO_IOMAP=all
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" bin/HSMEditor.Tests.dll -noshadow -parallel none -xml bin/tests.xml
+rm -f bin/tests.xml
+# A fresh home: the program keeps window sizes and options in the (Mono) registry under it.
+home=$(mktemp -d)
+HOME=$home timeout 1200 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" bin/HSMEditor.Tests.dll -noshadow -parallel none -xml bin/tests.xml
 rc=$?
 total=$(grep -o 'total="[0-9]*"' bin/tests.xml 2>/dev/null | head -1 | tr -dc 0-9)
 failed=$(grep -o 'failed="[0-9]*"' bin/tests.xml 2>/dev/null | head -1 | tr -dc 0-9)

@@ -15,6 +15,7 @@ Friend Class clsSaveLoad
 	Private sFuncName As String
 	
     Private instanceCtrl As New clsInstanceControl
+    Private Shared numDoc As Integer
 	
 	Public Function Initialize(ByRef frm As frmDoc, ByRef objGraph As clsGrafo, ByRef oUndRed As clsLib_UndoRedo) As Boolean
 		af = frm.AddFlow1
@@ -225,8 +226,7 @@ ErrorSave:
 	Private Sub OpenDiagramEmpty()
 		' contador para generar el nombre automático de los diagramas nuevos
 		' HSM_0000.hsm, HSM_0001.hsm...
-		Static numDoc As Integer
-		' Static keeps one counter per object, starting at 0. For example, 12 gives
+		' numDoc is shared by all documents and starts at 0. For example, 12 gives
 		' "HSM_0012.hsm", and 10000 wraps to "HSM_0000.hsm".
 		sFullFilename = "HSM_" & Right("000" & VB6.Format(numDoc), 4) & "." & LCase("HSM")
 		numDoc = numDoc + 1

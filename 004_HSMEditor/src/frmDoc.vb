@@ -489,7 +489,7 @@ nextErr:
 	End Sub
 	
 	Public Sub mnuWindowArrangeIcons_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowArrangeIcons.Click
-        LayoutMdi(System.Windows.Forms.MdiLayout.ArrangeIcons)
+        mainFrm.LayoutMdi(System.Windows.Forms.MdiLayout.ArrangeIcons)
     End Sub
 
     Public Sub mnuWindowCascade_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowCascade.Popup
@@ -497,7 +497,7 @@ nextErr:
 	End Sub
 	
 	Public Sub mnuWindowCascade_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowCascade.Click
-        LayoutMdi(System.Windows.Forms.MdiLayout.Cascade)
+        mainFrm.LayoutMdi(System.Windows.Forms.MdiLayout.Cascade)
     End Sub
 	
 	Public Sub mnuWindowTileHorizontal_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowTileHorizontal.Popup
@@ -505,7 +505,7 @@ nextErr:
 	End Sub
 	
 	Public Sub mnuWindowTileHorizontal_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowTileHorizontal.Click
-        LayoutMdi(System.Windows.Forms.MdiLayout.TileHorizontal)
+        mainFrm.LayoutMdi(System.Windows.Forms.MdiLayout.TileHorizontal)
 	End Sub
 	
 	Public Sub mnuWindowTileVertical_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowTileVertical.Popup
@@ -513,7 +513,7 @@ nextErr:
 	End Sub
 	
 	Public Sub mnuWindowTileVertical_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuWindowTileVertical.Click
-        LayoutMdi(System.Windows.Forms.MdiLayout.TileVertical)
+        mainFrm.LayoutMdi(System.Windows.Forms.MdiLayout.TileVertical)
 	End Sub
 	
 	

@@ -36,6 +36,9 @@
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.WindowsDefaultLocation
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        ' The layout is computed in twips in code; Mono's font-based scaling would distort it and
+        ' make the stored window size grow at every start.
+        Me.AutoScale = False
         Me.BackColor = System.Drawing.SystemColors.Control
         Me.ControlBox = True
         Me.Enabled = True

@@ -54,6 +54,9 @@ Partial Class frmPropTransition
 		Me.MinimizeBox = False
 		Me.StartPosition = System.Windows.Forms.FormStartPosition.WindowsDefaultLocation
 		Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+		' The layout is computed in twips in code; Mono's font-based scaling would distort it and
+		' make the stored window size grow at every start.
+		Me.AutoScale = False
 		Me.BackColor = System.Drawing.SystemColors.Control
 		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Sizable
 		Me.ControlBox = True

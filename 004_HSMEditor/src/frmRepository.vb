@@ -90,6 +90,8 @@ Friend Class frmRepository
 					End Select
 				End With
                 linkInst.Stopped()
+                ' The form is reused for the next F2, so a closing without a button exits.
+                action = enumTipoNodo.SALIR
                 ShowDialog()
                 linkInst.Running()
                 Select Case action
@@ -106,7 +108,8 @@ Friend Class frmRepository
                 End Select
             End If
 		End If
-		Me.Close()
+		' Hidden, not closed: closing disposes the form, which the graph keeps for the next F2.
+		Me.Hide()
 	End Sub
 	Private Sub cmdSeekAllFsm_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSeekAllFsm.Click
 	End Sub

@@ -51,8 +51,9 @@ Module modLib_Rutas
 		Dim new_directory As String
 		Dim sa As SECURITY_ATTRIBUTES
 		
-		'ensure the path ends with a backslash
-		new_directory = NewDirectory
+		'ensure the path ends with a backslash; slashes count as separators too, as in the other
+		'path functions here, so every level of "/a/b\c" is created
+		new_directory = Replace(NewDirectory, "/", "\")
 		If Right(new_directory, 1) <> "\" Then new_directory = new_directory & "\"
 		
 		cur_pos = 1

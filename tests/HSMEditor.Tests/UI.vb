@@ -11,6 +11,9 @@ Imports HSM_Editor
 Friend Module UI
     Private host As Form
     Private ReadOnly answers As New Queue(Of Action(Of Form))
+    Private ReadOnly answering As New HashSet(Of Form)
+    Private replyFailure As Exception
+    Private ReadOnly answered As New List(Of Form)
     Private WithEvents ticker As System.Windows.Forms.Timer
 
     ''' <summary>Runs body on the UI thread and rethrows its failure; no answer may be left over.</summary>
@@ -26,6 +29,8 @@ Friend Module UI
                                       End Sub))
         Dim left As Integer = answers.Count
         answers.Clear()
+        If failure Is Nothing Then failure = replyFailure
+        replyFailure = Nothing
         If failure IsNot Nothing Then Throw New Exception(failure.ToString())
         If allAnswered Then Assert.True(left = 0, left & " expected dialog(s) never appeared")
     End Sub
@@ -36,6 +41,8 @@ Friend Module UI
                                 host = New Form With {.ShowInTaskbar = False}
                                 Dim h = host.Handle
                                 ticker = New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+                                ' An exception in an event of the program fails the test instead of opening an error box.
+                                AddHandler Application.ThreadException, Sub(sender, e) If replyFailure Is Nothing Then replyFailure = e.Exception
                                 ready.Set()
                                 Application.Run()
                             End Sub)
@@ -58,7 +65,7 @@ Friend Module UI
     ''' <summary>Answers the next input box or file dialog with this text, then OK (or Open/Save).</summary>
     Public Sub AnswerText(text As String)
         Answer(Sub(f)
-                   Dim box As Control = Find(f, Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox)
+                   Dim box As Control = Find(f, Function(c) TypeOf c Is TextBox OrElse (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown))
                    box.Text = text
                    For Each caption In {"OK", "Open", "Save"}
                        If Find(f, Function(c) TypeOf c Is Button AndAlso c.Text.Replace("&", "") = caption) IsNot Nothing Then
@@ -71,17 +78,29 @@ Friend Module UI
 
     Private Sub ticker_Tick(sender As Object, e As EventArgs) Handles ticker.Tick
         If answers.Count = 0 Then Exit Sub
+        ' The newest modal dialog not being answered yet gets the answer, so a dialog that an
+        ' answer opens (a message box over a property dialog) is answered in turn.
+        Dim target As Form = Nothing
         For Each f As Form In Application.OpenForms
-            If f.Modal AndAlso f.Visible Then
-                ticker.Enabled = False
-                Try
-                    answers.Dequeue()(f)
-                Finally
-                    ticker.Enabled = True
-                End Try
-                Exit Sub
-            End If
+            If f.Modal AndAlso f.Visible AndAlso Not answering.Contains(f) Then target = f
         Next
+        If target Is Nothing Then Exit Sub
+        ' The answer runs after the tick returns: the timer does not tick again inside its own
+        ' handler, so a dialog opened by the answer would never be answered.
+        answering.Add(target)
+        If Not answered.Contains(target) Then answered.Add(target)
+        Dim reply = answers.Dequeue()
+        host.BeginInvoke(New MethodInvoker(Sub()
+                                               Try
+                                                   reply(target)
+                                               Catch ex As Exception
+                                                   ' A failed answer closes its dialog, so the test ends and Run reports it.
+                                                   If replyFailure Is Nothing Then replyFailure = ex
+                                                   target.Close()
+                                               Finally
+                                                   answering.Remove(target)
+                                               End Try
+                                           End Sub))
     End Sub
 
     Public Function Find(root As Control, match As Func(Of Control, Boolean)) As Control
@@ -99,6 +118,8 @@ Friend Module UI
 
     ''' <summary>Starts the program as modMain does without arguments: main window and HSM_0000.</summary>
     Public Function StartEmpty() As frmMain
+        ' A fresh program numbers its new documents from HSM_0000 again.
+        GetType(clsSaveLoad).GetField("numDoc", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, 0)
         Dim frm As New frmMain
         mainFrm = frm
         mainFrm.InitMainFrm("", True)
@@ -114,8 +135,27 @@ Friend Module UI
                 Next
                 mainFrm.Close()
                 mainFrm.Dispose()
+                ' Dialogs are hidden, not disposed, when closed; left to the finalizer, a message
+                ' box would be removed from its owner after the owner's fonts are gone.
+                For Each f In answered
+                    If Not f.IsDisposed Then f.Dispose()
+                Next
+                answered.Clear()
             End Sub, False)
     End Sub
+
+    ''' <summary>Answers the next message box with this button and adds its text (Mono draws it, no label) to texts.</summary>
+    Public Sub AnswerMessage(caption As String, texts As List(Of String))
+        Answer(Sub(f)
+                   texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+                   ClickButton(f, caption)
+               End Sub)
+    End Sub
+
+    ''' <summary>A unique path under /tmp for a diagram file of one test.</summary>
+    Public Function TempHsm() As String
+        Return "/tmp/hsmtest_" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".hsm"
+    End Function
 
     Public Function Doc() As frmDoc
         Return CType(mainFrm.ActiveMdiChild, frmDoc)

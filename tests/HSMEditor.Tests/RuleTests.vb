@@ -1,0 +1,51 @@
+Imports HSM_Editor
+
+''' <summary>The diagram rules that the drawing jobs rest on, through clsGrafo/clsNode/clsLink on a document.</summary>
+Public Class RuleTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseAll()
+    End Sub
+
+    <Fact>
+    Public Sub DrawingStillWorksAfterAZoomChange()
+        Run(Sub()
+                StartEmpty()
+                Doc().mnuViewZoomValue(3).PerformClick()   ' 50%
+                DrawNode("sta", 10, 10, 60, 40)
+                Assert.Equal(1, DiagramTests.Kind(4).Count)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ASecondLinkFromAnInitialNodeTakesOverItsTransition()
+        Run(Sub()
+                StartEmpty()
+                DrawNode("sta", 10, 10, 110, 70)
+                DrawNode("sta", 250, 10, 350, 70)
+                DrawNode("ini", 150, 150, 160, 160)
+                Dim ini As AddFlow4Lib.afNode = DiagramTests.NodeAtPx(150, 150), b As AddFlow4Lib.afNode = DiagramTests.NodeAtPx(250, 10)
+                DiagramTests.LinkPx(155, 155, 60, 40)
+                DiagramTests.LinkPx(155, 155, 300, 40)
+                Assert.Equal(1, ini.OutLinks.Count)
+                Assert.Same(b, CType(ini.OutLinks.Item(1), AddFlow4Lib.afLink).Dst)
+                Assert.Equal(1, DiagramTests.Kind(8).Count)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ANewStateTakesTheFirstFreeNameAndTheNextIndex()
+        Run(Sub()
+                StartEmpty()
+                DrawNode("sta", 10, 10, 110, 70)
+                DrawNode("sta", 250, 10, 350, 70)
+                Click(Canvas(), 60, 40)
+                Key(Canvas(), Keys.Delete)
+                DrawNode("sta", 10, 150, 110, 210)
+                Dim n As AddFlow4Lib.afNode = DiagramTests.NodeAtPx(10, 150)
+                Assert.Equal("·State_1·" & vbCrLf, n.Text)
+                Assert.Equal("2", Split(n.Tag, Chr(8))(0))
+            End Sub)
+    End Sub
+End Class
