@@ -48,4 +48,47 @@ Public Class RuleTests
                 Assert.Equal("2", Split(n.Tag, Chr(8))(0))
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub SaveAndOpenKeepTheDiagramAndItsTreeList()
+        Dim file = TempHsm()
+        Run(Sub()
+                StartEmpty()
+                ' A valid machine: a process holding two states, the initial one and a transition.
+                DrawNode("prc", 5, 5, 400, 260)
+                DrawNode("sta", 20, 40, 120, 100)
+                DrawNode("sta", 250, 40, 350, 100)
+                DrawNode("ini", 150, 180, 160, 190)
+                DiagramTests.LinkPx(155, 185, 70, 70)
+                DiagramTests.LinkPx(70, 70, 300, 70)
+                AnswerText(file)
+                Toolbar("sav")
+                Toolbar("sav")
+                Dim saved = IO.File.ReadAllText(file)
+                Dim before = DiagramTests.Shown().Select(Function(n) n.Text & "|" & n.Tag & "|" & n.UserData).ToArray()
+                Doc().Close()
+                AnswerText(file)
+                Toolbar("ope")
+                Assert.Equal(before, DiagramTests.Shown().Select(Function(n) n.Text & "|" & n.Tag & "|" & n.UserData).ToArray())
+                ' Saved again, the reopened diagram writes the same file, tree list included.
+                Toolbar("sav")
+                Assert.Equal(saved, IO.File.ReadAllText(file))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AStateDialogKeepsItsEditorsInsideItsWindow()
+        Run(Sub()
+                StartEmpty()
+                DrawNode("sta", 10, 10, 110, 70)
+                Dim inside As Boolean
+                Answer(Sub(f)
+                           Dim d = CType(f, frmPropState)
+                           inside = d.SSTab1.Right <= d.ClientSize.Width AndAlso d.txtAccionInput.Right <= d.SSTab1.Width
+                           d.cmdCancelar.PerformClick()
+                       End Sub)
+                DoubleClick(Canvas(), 60, 40)
+                Assert.True(inside)
+            End Sub)
+    End Sub
 End Class

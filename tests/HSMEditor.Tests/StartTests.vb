@@ -16,7 +16,7 @@ Public Class StartTests
                 Assert.True(mainFrm.Visible)
                 Assert.Equal(1, mainFrm.MdiChildren.Length)
                 Assert.Equal("HSM_0000", Doc().Text)
-                Assert.False(mainFrm.Toolbar1.Buttons.Item("sta").Enabled = False)
+                Assert.True(mainFrm.Toolbar1.Buttons.Item("sta").Enabled)
             End Sub)
     End Sub
 
