@@ -37,9 +37,17 @@ Friend Module UI
 
     Private Sub StartThread()
         Dim ready As New ManualResetEvent(False)
+        Dim startFailure As Exception = Nothing
         Dim t As New Thread(Sub()
-                                host = New Form With {.ShowInTaskbar = False}
-                                Dim h = host.Handle
+                                Try
+                                    host = New Form With {.ShowInTaskbar = False}
+                                    Dim h = host.Handle
+                                Catch ex As Exception
+                                    startFailure = ex    ' e.g. no X display
+                                    host = Nothing
+                                    ready.Set()
+                                    Return
+                                End Try
                                 ticker = New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
                                 ' An exception in an event of the program fails the test instead of opening an error box.
                                 AddHandler Application.ThreadException, Sub(sender, e) If replyFailure Is Nothing Then replyFailure = e.Exception
@@ -50,6 +58,7 @@ Friend Module UI
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         ready.WaitOne()
+        If startFailure IsNot Nothing Then Throw New Exception("the UI thread could not start", startFailure)
     End Sub
 
     ''' <summary>The next modal dialog that opens gets this answer.</summary>
