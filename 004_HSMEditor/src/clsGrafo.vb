@@ -168,14 +168,14 @@ Friend Class clsGrafo
         undRed.StoreGraphChanges()
     End Function
 
-    Public Sub Save()
+    Public Function Save(Optional ByVal bAskName As Boolean = False) As Boolean
         'esto es necesario, aunque el grafo no haya cambiado porque el archivo .def
         'está asociado con las prioridades u otras características no almacenadas en el gráfico (.hsm)
         Generate()
 
         'saving in .hsm and .def format
-        saveLoad.Save()
-    End Sub
+        Save = saveLoad.Save(bAskName)
+    End Function
 
     Public Sub MouseMovePos(ByRef x As Single, ByRef y As Single, Optional ByRef forceReturnTonormal As Boolean = False)
         Dim w As Single

@@ -123,10 +123,12 @@ Friend Class clsLib_UndoRedo
         af.LoadFile(file)
         On Error GoTo 0
         RaiseEvent GetGraphConfig()
-        ' Snapshot 0 is the starting state, so reaching it clears the modified state.
+        ' Snapshot 0 is the starting state, so reaching it clears the modified state; any other
+        ' counts as a stored change.
         If (nUndo = 0) Then
             ClearGraphChanges()
         Else
+            bChanged = True
             af.SetChangedFlag(True)
         End If
         Exit Sub

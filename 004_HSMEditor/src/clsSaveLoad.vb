@@ -73,12 +73,12 @@ Friend Class clsSaveLoad
 		End Get
 	End Property
 	
-	Public Function Save() As Boolean
-		' Returns False when nothing has changed. A new document keeps bNewDoc until a Save As
-		' succeeds.
+	Public Function Save(Optional ByVal bAskName As Boolean = False) As Boolean
+		' Returns False when nothing has changed. A new document, or a save that asks for a name,
+		' goes through Save As; a new document keeps bNewDoc until a Save As succeeds.
 		If g.HasChanged() Then
 			fr.Activate()
-			If fr.bNewDoc Then
+			If fr.bNewDoc Or bAskName Then
 				If FileSaveAs Then
 					fr.bNewDoc = False
 					Save = True
@@ -105,7 +105,8 @@ Friend Class clsSaveLoad
 			ansSave = MsgBox(MI6, MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Exclamation, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name)
 			Select Case ansSave
 				Case MsgBoxResult.Yes
-					If Not Save Then
+					' Saved as the "sav" button saves, with the tree list generated first.
+					If Not g.Save Then
 						AskIfChanged = True
 					End If
 				Case MsgBoxResult.No
@@ -218,7 +219,7 @@ ErrorSave:
             .CheckFileExists = True
             .ShowReadOnly = Not hideReadOnly
             .ShowDialog()
-            hideReadOnly = Not .ReadOnlyChecked
+            hideReadOnly = .ReadOnlyChecked
             GetFileName = .FileName
         End With
 	End Function

@@ -88,6 +88,8 @@ Friend Class frmMain
         Top = VB6.TwipsToPixelsY(CDbl(GetSetting(Assembly.GetExecutingAssembly.GetName.Name, "Settings", "MainTop", CStr(VB6.PixelsToTwipsY(Top)))))
         Width = VB6.TwipsToPixelsX(CDbl(GetSetting(Assembly.GetExecutingAssembly.GetName.Name, "Settings", "MainWidth", CStr(VB6.PixelsToTwipsX(Width)))))
         Height = VB6.TwipsToPixelsY(CDbl(GetSetting(Assembly.GetExecutingAssembly.GetName.Name, "Settings", "MainHeight", CStr(VB6.PixelsToTwipsY(Height)))))
+        ' With no document yet, the document buttons are off until one sets them.
+        DisableButtons()
     End Sub
 
 	''' <summary>

@@ -102,7 +102,8 @@ Friend Class frmPropProcess
     Private Sub cmdValidar_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdValidar.Click
         If HasChanged() Then
             If MsgBox("This can reorganize all process index of the diagram", MsgBoxStyle.OkCancel, "The process index has changed") = MsgBoxResult.Ok Then
-                nd.PutData(Me.txtIndice.Text, clsNode.tipoParamEstado_Process.STA_INDEX, node)
+                ' A raised index is written one higher, so the process already there ends below.
+                nd.PutData(VB6.Format(Val(Me.txtIndice.Text) + IIf(Val(Me.txtIndice.Text) > Val(Me.old.indice), 1, 0)), clsNode.tipoParamEstado_Process.STA_INDEX, node)
                 nd.NormalizeProcessIndex(node)
                 Me.txtIndice.Text = nd.GetData(clsNode.tipoParamEstado_Process.STA_INDEX, node)
                 ' Reread after renumbering, since the stored index may differ from what was typed,

@@ -321,8 +321,9 @@ Partial Friend Class frmPropState
                 ' On OK the new index is written to the node and the whole diagram is renumbered
                 ' right away. Cancel on the dialog does not undo this.
                 If (MsgBox("This can reorganize all index of this diagram", MsgBoxStyle.OkCancel, "The index has changed") = MsgBoxResult.OK) Then
-                    ' modificar el dato dentro del nodo
-                    nd.PutData(txtIndice.Text, clsNode.tipoParamEstado_Process.STA_INDEX, node)
+                    ' modificar el dato dentro del nodo; a raised index is written one higher, so
+                    ' the state already at the new index ends below this one
+                    nd.PutData(VB6.Format(Val(txtIndice.Text) + IIf(Val(txtIndice.Text) > Val(old.indice), 1, 0)), clsNode.tipoParamEstado_Process.STA_INDEX, node)
 
                     ' reorganizar el diagrama
                     nd.NormalizeStateIndex(node)

@@ -270,7 +270,8 @@ Friend Class frmPropTransition
 		' counting it again.
 		If old.priority <> txtPrioridad.Text Then
 			If MsgBox("This can reorganize all priorities of this node", MsgBoxStyle.OKCancel, "The priority has changed") = MsgBoxResult.Ok Then
-				lk.PutData(txtPrioridad.Text, clsLink.tipoLink.LNK_PRIORITY, link)
+				' A raised priority is written one higher, so the transition already there ends below.
+				lk.PutData(VB6.Format(Val(txtPrioridad.Text) + IIf(Val(txtPrioridad.Text) > Val(old.priority), 1, 0)), clsLink.tipoLink.LNK_PRIORITY, link)
 				lk.NormalizeTransitionPriority(link.Org, link)
 				lk.ShowAllTransitionDataOfANode((link.Org))
 				' Renumbering can change this link's own value, for example a typed 2 may come

@@ -184,16 +184,17 @@ Module modLib_Rutas
 			
 		Else
 			
-			'prefix the current dir
+			'prefix the current dir, joined with this system's separator
 			Dim s As String : s = CurDir()
-			' A trailing backslash, as in a root like "C:\", is removed so joining does not give a
-			' double backslash.
-			If Right(s, 1) = "\" Then s = Left(s, Len(s) - 1)
+			Dim sep As String : sep = IO.Path.DirectorySeparatorChar
+			' A trailing separator, as in a root like "C:\", is removed so joining does not give a
+			' double one.
+			If Right(s, 1) = sep Then s = Left(s, Len(s) - 1)
 			If Left(sPathFile, 2) = ".\" Then
-				' Mid from 2 keeps the backslash: ".\f" becomes curdir & "\f".
-				s = s & Mid(sPathFile, 2)
+				' ".\f" becomes curdir & sep & "f".
+				s = s & sep & Mid(sPathFile, 3)
 			Else
-				s = s & "\" & sPathFile
+				s = s & sep & sPathFile
 			End If
 			FileConRuta = s
 			

@@ -138,23 +138,23 @@ Public Class DiagramTests
                 Assert.Equal("1 State_1", shown)
                 Dim idle As AddFlow4Lib.afNode = NodeAtPx(10, 10), second As AddFlow4Lib.afNode = NodeAtPx(250, 10)
                 Assert.Equal("·Idle·" & vbCrLf & "#entry:" & vbCrLf & " x = 1;" & vbCrLf, idle.Text)
-                ' A new index renumbers the other states.
+                ' A new index renumbers the other states; raised, the one already there ends below.
                 Answer(Sub(f)
                            Dim d = CType(f, frmPropState)
-                           d.txtIndice.Text = "1"
+                           d.txtIndice.Text = "2"
                            AnswerButton("OK")            ' reorganize the indexes
                            LeaveCtl(d.txtIndice)
                            d.cmdValidar.PerformClick()
                        End Sub)
-                DoubleClick(Canvas(), 300, 40)
+                DoubleClick(Canvas(), 60, 40)
                 Assert.Equal({"2", "1"}, {Split(idle.Tag, Chr(8))(0), Split(second.Tag, Chr(8))(0)})
                 Answer(Sub(f)
                            Dim d = CType(f, frmPropProcess)
-                           d.txtIndice.Text = "1"
+                           d.txtIndice.Text = "2"
                            AnswerButton("OK")
                            d.cmdValidar.PerformClick()
                        End Sub)
-                DoubleClick(Canvas(), 300, 130)
+                DoubleClick(Canvas(), 60, 130)
                 Assert.Equal({"#2", "#1"}, {NodeAtPx(10, 100).Text, NodeAtPx(250, 100).Text})
                 AnswerText("Stop")
                 DoubleClick(Canvas(), 35, 215)
@@ -184,6 +184,16 @@ Public Class DiagramTests
                 DoubleClick(Canvas(), 150, 130)
                 Assert.Equal({"2", "1"}, Priorities(a))
                 Assert.Equal({"[1]x > 0" & vbCrLf & "/y = 1" & vbCrLf, "[2]" & vbCrLf}, Texts(8))
+                ' Raised again, the transition already at that priority ends below it.
+                Answer(Sub(f)
+                           Dim d = CType(f, frmPropTransition)
+                           d.txtPrioridad.Text = "2"
+                           AnswerButton("OK")
+                           LeaveCtl(d.txtPrioridad)
+                           d.cmdValidar.PerformClick()
+                       End Sub)
+                DoubleClick(Canvas(), 150, 130)
+                Assert.Equal({"1", "2"}, Priorities(a))
                 ' A self-transition offers entry and exit actions; unchecked, it is drawn dashed.
                 Click(Canvas(), 300, 130)
                 Drag(Canvas(), 300, 130, 305, 135)
@@ -259,6 +269,9 @@ Public Class DiagramTests
                 Assert.Equal({"·State_1·" & vbCrLf, "·State_2·" & vbCrLf}, Texts(4))
                 Assert.False(buttons.Item("rdo").Enabled)
                 Assert.True(buttons.Item("und").Enabled)
+                ' Redone past the start, the diagram stays changed after a click that edits nothing.
+                Click(Canvas(), 500, 400)
+                Assert.True(buttons.Item("sav").Enabled)
             End Sub)
     End Sub
 

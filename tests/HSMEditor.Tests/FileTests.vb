@@ -32,17 +32,19 @@ Public Class FileTests
                 mainFrm.mnuFileOpen.PerformClick()
                 Dim opened = Doc()
                 Assert.Equal(Path.GetFileNameWithoutExtension(file), opened.Text)
+                Assert.False(opened.AddFlow1.ReadOnly)
                 ' The open file again, from the button: its window comes to the front.
                 first.Activate()
                 AnswerText(file)
                 Toolbar("ope")
                 Assert.Same(opened, Doc())
                 Assert.Equal(2, mainFrm.MdiChildren.Length)
-                ' After it is closed, opening it again gives a new window.
+                ' After it is closed, opening it again gives a new window, read-only when the box is ticked.
                 opened.Close()
-                AnswerText(file)
+                AnswerText(file, True)
                 Toolbar("ope")
                 Assert.NotSame(opened, Doc())
+                Assert.True(Doc().AddFlow1.ReadOnly)
                 Assert.Equal(Path.GetFileNameWithoutExtension(file), Doc().Text)
                 AnswerText(other)
                 Toolbar("ope")
@@ -109,7 +111,8 @@ Public Class FileTests
                 AnswerText(file)
                 d.mnuFileClose.PerformClick()
                 Assert.True(d.IsDisposed)
-                Assert.True(IO.File.Exists(file))
+                ' Saved as "sav" saves: with the tree list generated for it.
+                Assert.Matches("\[Name\]\r\n +HSM_0000\r\n", IO.File.ReadAllText(file))
                 mainFrm.mnuFileNew.PerformClick()
                 Doc().mnuHideComments.PerformClick()
                 ' Exiting asks too; No discards the change.

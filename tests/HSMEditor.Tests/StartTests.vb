@@ -28,16 +28,26 @@ Public Class StartTests
                 Doc().AddFlow1.SaveFile(file)
             End Sub)
         CloseAll()
-        ' modMain's CLAL_OPEN_FILE branch, after clsCmdLine accepted the argument.
-        Run(Sub()
-                Assert.True(frmMain.IsThisAValidFile(file))
-                mainFrm = New frmMain
-                mainFrm.InitMainFrm(file, False)
-                Assert.Equal(1, mainFrm.MdiChildren.Length)
-                Assert.Equal(Path.GetFileNameWithoutExtension(file), Doc().Text)
-                Assert.Equal(file, Doc().sFullDocname)
-                Assert.Equal(FormWindowState.Maximized, Doc().WindowState)
-            End Sub)
+        ' modMain's CLAL_OPEN_FILE branch, after clsCmdLine accepted the argument, given relative
+        ' to the working folder; opening the same file again brings its window to the front.
+        Dim cwd = Environment.CurrentDirectory
+        Environment.CurrentDirectory = Path.GetDirectoryName(file)
+        Try
+            Run(Sub()
+                    Dim name = Path.GetFileName(file)
+                    Assert.True(frmMain.IsThisAValidFile(name))
+                    mainFrm = New frmMain
+                    mainFrm.InitMainFrm(name, False)
+                    Assert.Equal(Path.GetFileNameWithoutExtension(file), Doc().Text)
+                    Assert.Equal(file, Doc().sFullDocname)
+                    Assert.Equal(FormWindowState.Maximized, Doc().WindowState)
+                    AnswerText(file)
+                    mainFrm.mnuFileOpen.PerformClick()
+                    Assert.Equal(1, mainFrm.MdiChildren.Length)
+                End Sub)
+        Finally
+            Environment.CurrentDirectory = cwd
+        End Try
     End Sub
 
     ''' <summary>The real program with a command line: /? shows help twice (help, then no file), a bad argument once.</summary>

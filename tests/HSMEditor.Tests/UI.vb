@@ -71,9 +71,10 @@ Friend Module UI
         Answer(Sub(f) ClickButton(f, caption))
     End Sub
 
-    ''' <summary>Answers the next input box or file dialog with this text, then OK (or Open/Save).</summary>
-    Public Sub AnswerText(text As String)
+    ''' <summary>Answers the next input box or file dialog with this text (ticking its check box if asked), then OK (or Open/Save).</summary>
+    Public Sub AnswerText(text As String, Optional tick As Boolean = False)
         Answer(Sub(f)
+                   If tick Then CType(Find(f, Function(c) TypeOf c Is CheckBox), CheckBox).Checked = True
                    Dim box As Control = Find(f, Function(c) TypeOf c Is TextBox OrElse (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown))
                    box.Text = text
                    For Each caption In {"OK", "Open", "Save"}
