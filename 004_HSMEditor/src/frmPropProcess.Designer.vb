@@ -29,7 +29,7 @@
         Me.lblIndice = New System.Windows.Forms.Label
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Text = "Process"
-        Me.ClientSize = New System.Drawing.Size(108, 55)
+        Me.ClientSize = New System.Drawing.Size(108, 63)
         Me.Location = New System.Drawing.Point(3, 27)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -72,7 +72,7 @@
         Me.txtIndice.Name = "txtIndice"
         Me.cmdValidar.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.cmdValidar.Text = "Ok"
-        Me.cmdValidar.Size = New System.Drawing.Size(89, 17)
+        Me.cmdValidar.Size = New System.Drawing.Size(89, 25)
         Me.cmdValidar.Location = New System.Drawing.Point(8, 32)
         Me.cmdValidar.TabIndex = 1
         Me.cmdValidar.BackColor = System.Drawing.SystemColors.Control
