@@ -1,6 +1,7 @@
 ' Stands in for Microsoft.VisualBasic.Compatibility.VB6.MenuItemArray (the VB6 menu control array
 ' of the .NET Framework compatibility library): items by index, and their Click and Popup events
-' raised with the item as sender.
+' raised with the item as sender (also when Mono raises them on a copy that it merged into an MDI
+' parent's menu, since the copy keeps the item's handlers).
 Imports System.ComponentModel
 
 Namespace Microsoft.VisualBasic.Compatibility.VB6
@@ -21,8 +22,8 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         Public Sub SetIndex(ByVal o As MenuItem, ByVal Index As Short)
             items(Index) = o
-            AddHandler o.Click, AddressOf ItemClick
-            AddHandler o.Popup, AddressOf ItemPopup
+            AddHandler o.Click, Sub(sender, e) RaiseEvent Click(o, e)
+            AddHandler o.Popup, Sub(sender, e) RaiseEvent Popup(o, e)
         End Sub
 
         Public Function GetIndex(ByVal o As MenuItem) As Short
@@ -52,14 +53,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Next
             Return u
         End Function
-
-        Private Sub ItemClick(ByVal sender As Object, ByVal e As EventArgs)
-            RaiseEvent Click(sender, e)
-        End Sub
-
-        Private Sub ItemPopup(ByVal sender As Object, ByVal e As EventArgs)
-            RaiseEvent Popup(sender, e)
-        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub

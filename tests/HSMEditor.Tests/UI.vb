@@ -170,6 +170,16 @@ Friend Module UI
         Return CType(mainFrm.ActiveMdiChild, frmDoc)
     End Function
 
+    ''' <summary>Every copy of a menu item in the main window's bar as Mono shows it while a document is open
+    ''' (the document's menu merged with the main window's), by its path of captions without "&".</summary>
+    Public Function Merged(ParamArray path() As String) As MenuItem()
+        Dim items As IEnumerable(Of Menu) = {Doc().MergedMenu}
+        For Each caption In path
+            items = items.SelectMany(Function(m) m.MenuItems.Cast(Of MenuItem)()).Where(Function(m) m.Text.Replace("&", "") = caption).ToArray()
+        Next
+        Return items.Cast(Of MenuItem)().ToArray()
+    End Function
+
     ''' <summary>The diagram control that the document's AxAddFlow hosts.</summary>
     Public Function Canvas(Optional d As frmDoc = Nothing) As Control
         If d Is Nothing Then d = Doc()

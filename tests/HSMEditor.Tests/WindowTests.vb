@@ -20,19 +20,20 @@ Public Class WindowTests
                 d.mnuViewShowGrid.PerformClick()
                 d.mnuViewSnapToGrid.PerformClick()
                 Assert.True(af.ShowGrid AndAlso d.mnuViewShowGrid.Checked AndAlso af.SnapToGrid AndAlso d.mnuViewSnapToGrid.Checked)
-                d._mnuViewGridSizeValue_2.PerformClick()
+                ' Indexed items are clicked as the main window's bar shows them: merged copies.
+                Merged("View", "Grid", "Grid Size", "180").Single().PerformClick()
                 Assert.Equal(180, af.xGrid)
                 Assert.True(d._mnuViewGridSizeValue_2.Checked And Not d._mnuViewGridSizeValue_0.Checked)
-                d._mnuViewZoomValue_0.PerformClick()
+                Merged("View", "Zoom", "150%").Single().PerformClick()
                 Assert.Equal(150S, af.xZoom)
-                d._mnuViewZoomValue_4.PerformClick()
+                Merged("View", "Zoom", "25%").Single().PerformClick()
                 Assert.Equal(25S, af.yZoom)
                 Assert.True(d._mnuViewZoomValue_4.Checked And Not d._mnuViewZoomValue_0.Checked)
                 ' Variable asks again until the value is within 1..1000.
                 AnswerText("0")
                 AnswerText("1001")
                 AnswerText("250")
-                d._mnuViewZoomValue_6.PerformClick()
+                Merged("View", "Zoom", "Variable").Single().PerformClick()
                 Assert.Equal(250S, af.xZoom)
             End Sub)
     End Sub
@@ -65,15 +66,18 @@ Public Class WindowTests
 
     <Fact>
     Public Sub HelpAboutShowsTheAboutBox()
-        Dim title As String = Nothing
+        Dim titles As New List(Of String)
         Run(Sub()
                 StartEmpty()
-                Answer(Sub(f)
-                           title = f.Text
-                           ClickButton(f, "OK")
-                       End Sub)
-                Doc()._mnuHelpAbout_1.PerformClick()
+                ' The main window's and the document's "?" menus, both merged into the main window's bar.
+                For Each item In Merged("?", "About...")
+                    Answer(Sub(f)
+                               titles.Add(f.Text)
+                               ClickButton(f, "OK")
+                           End Sub)
+                    item.PerformClick()
+                Next
             End Sub)
-        Assert.Equal("About HSM Editor", title)
+        Assert.Equal({"About HSM Editor", "About HSM Editor"}, titles)
     End Sub
 End Class
