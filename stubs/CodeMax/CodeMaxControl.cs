@@ -34,13 +34,29 @@ namespace CodeMax
         }
 
         /// <summary>
-        /// Mono's text box shrinks back to its first height when its window is created; the
-        /// parent's layout gives it the size docking asks for again.
+        /// Mono's text box shrinks back to its first height when its window is created or its font
+        /// changes; the parent's layout gives it the size docking asks for again.
         /// </summary>
         protected override void OnHandleCreated(EventArgs e)
         {
             base.OnHandleCreated(e);
             Parent?.PerformLayout();
+        }
+
+        protected override void OnFontChanged(EventArgs e)
+        {
+            base.OnFontChanged(e);
+            Parent?.PerformLayout();
+        }
+
+        /// <summary>
+        /// The editor's text has CR LF line ends, as the program splits it on CR; Mono's box ends
+        /// typed lines with LF alone.
+        /// </summary>
+        string ICodeMax.Text
+        {
+            get => Text.Replace("\r\n", "\n").Replace("\n", "\r\n");
+            set => Text = value;
         }
 
         /// <summary>

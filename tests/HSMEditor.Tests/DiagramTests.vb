@@ -131,13 +131,14 @@ Public Class DiagramTests
                            AnswerButton("OK")            ' the name is already used
                            d.cmdValidar.PerformClick()
                            d.txtNombre.Text = "Idle"
-                           d.txtAccionInput.Text = "x = 1;"
+                           ' Typed as the user does: the text box ends a line with LF alone.
+                           d.txtAccionInput.Controls(0).Text = "x = 1;" & vbLf & "y = 2;"
                            d.cmdValidar.PerformClick()
                        End Sub)
                 DoubleClick(Canvas(), 60, 40)
                 Assert.Equal("1 State_1", shown)
                 Dim idle As AddFlow4Lib.afNode = NodeAtPx(10, 10), second As AddFlow4Lib.afNode = NodeAtPx(250, 10)
-                Assert.Equal("·Idle·" & vbCrLf & "#entry:" & vbCrLf & " x = 1;" & vbCrLf, idle.Text)
+                Assert.Equal("·Idle·" & vbCrLf & "#entry:" & vbCrLf & " x = 1;" & vbCrLf & " y = 2;" & vbCrLf, idle.Text)
                 ' A new index renumbers the other states.
                 Answer(Sub(f)
                            Dim d = CType(f, frmPropState)
