@@ -73,10 +73,10 @@ namespace AddFlow4Lib
         public AddFlowLinks InLinks { get; }
         public AddFlowLinks OutLinks { get; }
 
-        /// <summary>AutoSize = afAdjustNodeSizetoText: the box follows its text.</summary>
+        /// <summary>AutoSize = afAdjustNodeSizetoText: the box follows its text, an empty one too.</summary>
         void Fit()
         {
-            if (autoSize != AutoSizeConstants.afAdjustNodeSizetoText || text.Length == 0 || font == null) return;
+            if (autoSize != AutoSizeConstants.afAdjustNodeSizetoText || font == null) return;
             Size s = System.Windows.Forms.TextRenderer.MeasureText(text, font);
             width = (s.Width + 8) * AddFlowControl.TPP; height = (s.Height + 6) * AddFlowControl.TPP;
         }

@@ -97,6 +97,9 @@ Public Class DiagramTests
                 Dim a As AddFlow4Lib.afNode = NodeAtPx(10, 10), ini1 As AddFlow4Lib.afNode = NodeAtPx(10, 150)
                 Dim ini2 As AddFlow4Lib.afNode = NodeAtPx(100, 150), andN As AddFlow4Lib.afNode = NodeAtPx(200, 150)
                 LinkPx(60, 40, 300, 40)
+                ' The new label box is centred on the link's middle, (180, 40) px.
+                Dim lb = Kind(8).Single()
+                Assert.True(Math.Abs(lb.Left + lb.Width / 2 - 2700) <= 45 AndAlso Math.Abs(lb.Top + lb.Height / 2 - 600) <= 45, lb.Left & " " & lb.Top)
                 LinkPx(60, 40, 300, 40)
                 Assert.Equal({"1", "2"}, Priorities(a))
                 Assert.Equal({"[1]" & vbCrLf, "[2]" & vbCrLf}, Texts(8))
