@@ -97,6 +97,9 @@ Public Class DiagramTests
                 Dim a As AddFlow4Lib.afNode = NodeAtPx(10, 10), ini1 As AddFlow4Lib.afNode = NodeAtPx(10, 150)
                 Dim ini2 As AddFlow4Lib.afNode = NodeAtPx(100, 150), andN As AddFlow4Lib.afNode = NodeAtPx(200, 150)
                 LinkPx(60, 40, 300, 40)
+                ' The new label box is centred on the link's middle, (180, 40) px.
+                Dim lb = Kind(8).Single()
+                Assert.True(Math.Abs(lb.Left + lb.Width / 2 - 2700) <= 45 AndAlso Math.Abs(lb.Top + lb.Height / 2 - 600) <= 45, lb.Left & " " & lb.Top)
                 LinkPx(60, 40, 300, 40)
                 Assert.Equal({"1", "2"}, Priorities(a))
                 Assert.Equal({"[1]" & vbCrLf, "[2]" & vbCrLf}, Texts(8))
@@ -131,13 +134,14 @@ Public Class DiagramTests
                            AnswerButton("OK")            ' the name is already used
                            d.cmdValidar.PerformClick()
                            d.txtNombre.Text = "Idle"
-                           d.txtAccionInput.Text = "x = 1;"
+                           ' Typed as the user does: the text box ends a line with LF alone.
+                           d.txtAccionInput.Controls(0).Text = "x = 1;" & vbLf & "y = 2;"
                            d.cmdValidar.PerformClick()
                        End Sub)
                 DoubleClick(Canvas(), 60, 40)
                 Assert.Equal("1 State_1", shown)
                 Dim idle As AddFlow4Lib.afNode = NodeAtPx(10, 10), second As AddFlow4Lib.afNode = NodeAtPx(250, 10)
-                Assert.Equal("·Idle·" & vbCrLf & "#entry:" & vbCrLf & " x = 1;" & vbCrLf, idle.Text)
+                Assert.Equal("·Idle·" & vbCrLf & "#entry:" & vbCrLf & " x = 1;" & vbCrLf & " y = 2;" & vbCrLf, idle.Text)
                 ' A new index renumbers the other states; raised, the one already there ends below.
                 Answer(Sub(f)
                            Dim d = CType(f, frmPropState)
