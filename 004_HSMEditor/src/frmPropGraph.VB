@@ -104,6 +104,7 @@ Friend Class frmPropGraph
 		Call linkInst.Stopped()
 		ShowDialog()
 		Call linkInst.Running()
+		Dispose() ' closed, the dialog is unloaded, as in VB6; none is left for the finalizer at exit
 	End Sub
 	Private Sub frmPropGraph_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
 		Dim difyTwips, difxTwips As Single

@@ -66,6 +66,7 @@ Friend Class frmPropProcess
         linkInst.Stopped()
         ShowDialog()
         linkInst.Running()
+        Dispose() ' closed, the dialog is unloaded, as in VB6; none is left for the finalizer at exit
 	End Sub
 	Private Sub LoadBoxes(ByRef bReadOnly As Boolean)
 		If bReadOnly Then

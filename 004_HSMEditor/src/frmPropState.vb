@@ -154,6 +154,7 @@ Partial Friend Class frmPropState
 
         ' lanza de nuevo el thread que vigila las tareas
         linkInst.Running()
+        Dispose() ' closed, the dialog is unloaded, as in VB6; none is left for the finalizer at exit
     End Sub
 
     ' ******************************************************************

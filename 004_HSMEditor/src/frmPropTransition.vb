@@ -113,6 +113,7 @@ Friend Class frmPropTransition
 	
 		Me.ShowDialog()
 		Call linkInst.Running()
+		Dispose() ' closed, the dialog is unloaded, as in VB6; none is left for the finalizer at exit
 		
 	End Sub
 	Private Sub frmPropTransition_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
