@@ -169,12 +169,15 @@ Friend Class clsGrafo
     End Function
 
     Public Function Save(Optional ByVal bAskName As Boolean = False) As Boolean
+        ' The name is asked first, so the tree list carries the name the file is saved under.
+        If Not saveLoad.AskName(bAskName) Then Exit Function
+
         'esto es necesario, aunque el grafo no haya cambiado porque el archivo .def
         'está asociado con las prioridades u otras características no almacenadas en el gráfico (.hsm)
         Generate()
 
         'saving in .hsm and .def format
-        Save = saveLoad.Save(bAskName)
+        Save = saveLoad.Save()
     End Function
 
     Public Sub MouseMovePos(ByRef x As Single, ByRef y As Single, Optional ByRef forceReturnTonormal As Boolean = False)
@@ -663,7 +666,7 @@ Friend Class clsGrafo
                     wasOk = False
                 Else
                     'dibujamos un new objeto
-                    newNode = af.Nodes.Add(Microsoft.VisualBasic.Compatibility.VB6.Support.PixelsToTwipsX(leftWnd), Microsoft.VisualBasic.Compatibility.VB6.Support.PixelsToTwipsY(topWnd), Microsoft.VisualBasic.Compatibility.VB6.Support.PixelsToTwipsX(widthWnd), Microsoft.VisualBasic.Compatibility.VB6.Support.PixelsToTwipsY(heightWnd))
+                    newNode = af.Nodes.Add(Microsoft.VisualBasic.Compatibility.VB6.Support.PixelsToTwipsX(leftWnd) * 100 / af.xZoom + af.xScroll, Microsoft.VisualBasic.Compatibility.VB6.Support.PixelsToTwipsY(topWnd) * 100 / af.yZoom + af.yScroll, Microsoft.VisualBasic.Compatibility.VB6.Support.PixelsToTwipsX(widthWnd) * 100 / af.xZoom, Microsoft.VisualBasic.Compatibility.VB6.Support.PixelsToTwipsY(heightWnd) * 100 / af.yZoom)
                     Select Case nextNodeIs
                         Case tipoNextNodo.NEXT_NODO_IS_STATE
                             nd.SetAsState(newNode)

@@ -73,19 +73,23 @@ Friend Class clsSaveLoad
 		End Get
 	End Property
 	
-	Public Function Save(Optional ByVal bAskName As Boolean = False) As Boolean
-		' Returns False when nothing has changed. A new document, or a save that asks for a name,
-		' goes through Save As; a new document keeps bNewDoc until a Save As succeeds.
+	Public Function AskName(Optional ByVal bAskName As Boolean = False) As Boolean
+		' A new document, or a save that asks for a name, goes through Save As before the tree
+		' list is generated. False when the user cancels.
+		AskName = True
+		If fr.bNewDoc Or bAskName Then
+			fr.Activate()
+			AskName = FileSaveAs
+		End If
+	End Function
+	
+	Public Function Save() As Boolean
+		' Returns False when nothing has changed. A new document keeps bNewDoc until a save
+		' succeeds.
 		If g.HasChanged() Then
 			fr.Activate()
-			If fr.bNewDoc Or bAskName Then
-				If FileSaveAs Then
-					fr.bNewDoc = False
-					Save = True
-				End If
-			Else
-				Save = SaveDiagram
-			End If
+			Save = SaveDiagram
+			If Save Then fr.bNewDoc = False
 		End If
 	End Function
 	
@@ -130,7 +134,7 @@ Friend Class clsSaveLoad
                 ' The name and caption change before writing, so they stay changed even if the
                 ' save fails.
                 sFullFilename = .FileName
-                FileSaveAs = SaveDiagram
+                FileSaveAs = True
             End If
         End With
 	End Function
@@ -152,7 +156,7 @@ Friend Class clsSaveLoad
 		' A file with the read-only, hidden or system attribute is never overwritten, and the save
 		' returns False. Otherwise the previous .bak is deleted and the current file becomes the
 		' new .bak before writing.
-		If FileExist(sFullFilename, FileAttribute.ReadOnly Or FileAttribute.Hidden Or FileAttribute.System) Then
+		If FileExist(newFilname, FileAttribute.ReadOnly Or FileAttribute.Hidden Or FileAttribute.System) Then
 			If (GetAttr(sFullFilename) And (FileAttribute.ReadOnly Or FileAttribute.Hidden Or FileAttribute.System)) <> 0 Then
 				MsgBox("I can't save the changes in:" & vbCrLf & sFullFilename, MsgBoxStyle.Exclamation, "Attention!")
 				ok = False
@@ -168,7 +172,7 @@ Friend Class clsSaveLoad
 			af.SaveFile(sFullFilename)
 			On Error GoTo 0
 			' Errors here are swallowed by On Error Resume Next, so the save still returns True.
-			Call AppendTreeList(sFullFilename)
+			Call AppendTreeList(newFilname)
 			undRed.ClearGraphChanges()
 			undRed.Init(fr)
 			SaveDiagram = True

@@ -66,12 +66,12 @@ Public Class FileTests
                 Dim m = Regex.Match(text, "\r\n\(SLO\]\r\n[\s\S]*\[SLO\)#(\d+)\s*$")
                 Assert.True(m.Success, text)
                 Assert.Equal(CInt(m.Groups(1).Value), text.LastIndexOf("[SLO)#") + 6 - m.Index)
+                ' The tree list carries the name the file is saved under.
+                Assert.Matches("\[Name\]\r\n +" & Regex.Escape(name) & "\r\n", text)
                 ' Saved again: no dialog, the previous file becomes .bak.
                 IO.File.AppendAllText(file, "previous")
                 Toolbar("sav")
                 Assert.Equal(text & "previous", IO.File.ReadAllText(file & ".bak"))
-                ' The tree list is generated before the name is asked, so only this save carries it.
-                Assert.Matches("\[Name\]\r\n +" & Regex.Escape(name) & "\r\n", IO.File.ReadAllText(file))
                 ' A read-only file is refused with a message.
                 IO.File.Delete(file & ".bak")
                 SetAttr(file, FileAttribute.ReadOnly)
@@ -90,8 +90,8 @@ Public Class FileTests
         Run(Sub()
                 StartEmpty()
                 DrawNode("sta", 40, 40, 140, 100)
+                AnswerText(file)
                 AnswerMessage("OK", messages)
-                AnswerButton("Cancel")
                 Toolbar("sav")
             End Sub)
         Assert.Contains("There are errors in nodes", messages(0))
@@ -111,8 +111,8 @@ Public Class FileTests
                 AnswerText(file)
                 d.mnuFileClose.PerformClick()
                 Assert.True(d.IsDisposed)
-                ' Saved as "sav" saves: with the tree list generated for it.
-                Assert.Matches("\[Name\]\r\n +HSM_0000\r\n", IO.File.ReadAllText(file))
+                ' Saved as "sav" saves: with the tree list generated for the new name.
+                Assert.Matches("\[Name\]\r\n +" & Regex.Escape(Path.GetFileNameWithoutExtension(file)) & "\r\n", IO.File.ReadAllText(file))
                 mainFrm.mnuFileNew.PerformClick()
                 Doc().mnuHideComments.PerformClick()
                 ' Exiting asks too; No discards the change.

@@ -9,12 +9,18 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Public Sub DrawingStillWorksAfterAZoomChange()
+    Public Sub NodesDrawnWhileZoomedOrScrolledCoverTheDraggedRectangle()
         Run(Sub()
                 StartEmpty()
-                Doc().mnuViewZoomValue(3).PerformClick()   ' 50%
+                Doc().mnuViewZoomValue(3).PerformClick()   ' 50%: a pixel is 30 twips
                 DrawNode("sta", 10, 10, 60, 40)
-                Assert.Equal(1, DiagramTests.Kind(4).Count)
+                Dim n = DiagramTests.Kind(4).Single()
+                Assert.Equal(New Single() {300, 300, 1500, 900}, New Single() {n.Left, n.Top, n.Width, n.Height})
+                ' Scrolled 50 px to the right, past a far node, the next one still lands under the drag.
+                DrawNode("rem", 1500, 10, 1600, 40)
+                CType(Canvas(), ScrollableControl).AutoScrollPosition = New Drawing.Point(50, 0)
+                DrawNode("rem", 10, 100, 110, 130)
+                Assert.True(DiagramTests.Shown().Any(Function(x) x.Left = 1800 AndAlso x.Top = 3000 AndAlso x.Width = 3000))
             End Sub)
     End Sub
 
