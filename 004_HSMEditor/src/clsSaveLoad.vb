@@ -73,7 +73,7 @@ Friend Class clsSaveLoad
 		End Get
 	End Property
 	
-	Public Function AskName(Optional ByVal bAskName As Boolean = False) As Boolean
+	Public Function AskName(ByVal bAskName As Boolean) As Boolean
 		' A new document, or a save that asks for a name, goes through Save As before the tree
 		' list is generated. False when the user cancels.
 		AskName = True

@@ -96,7 +96,6 @@ Friend Class frmPropGraph
 		' Coloca el formulario centrado en la pantalla principal
 		Top = VB6.TwipsToPixelsY((VB6.PixelsToTwipsY(Screen.PrimaryScreen.Bounds.Height) - VB6.PixelsToTwipsY(Height)) / 2)
 		Left = VB6.TwipsToPixelsX((VB6.PixelsToTwipsX(Screen.PrimaryScreen.Bounds.Width) - VB6.PixelsToTwipsX(Width)) / 2)
-		SSTab1.SelectedTab.Hide() ' Mono keeps the last page shown visible in a reused dialog
 		SSTab1.SelectedIndex = 1
 		LoadBoxes(readOnly_Renamed)
 		' Muestra todos los subestados o enlaces disponibles

@@ -137,7 +137,6 @@ Partial Friend Class frmPropState
         Left = VB6.TwipsToPixelsX((VB6.PixelsToTwipsX(System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width) - VB6.PixelsToTwipsX(Me.Width)) / 2)
 
         ' The dialog opens on the During tab, which is index 1.
-        SSTab1.SelectedTab.Hide() ' Mono keeps the last page shown visible in a reused dialog
         SSTab1.SelectedIndex = 1
         LoadBoxes(readOnly_Renamed)
         MuestraEnlaces()

@@ -98,7 +98,6 @@ Friend Class frmPropTransition
 		Me.Top = Compatibility.VB6.TwipsToPixelsY((Compatibility.VB6.PixelsToTwipsY(Screen.PrimaryScreen.Bounds.Height) - Compatibility.VB6.PixelsToTwipsY(Me.Height)) / 2)
 		Me.Left = Compatibility.VB6.TwipsToPixelsX((Compatibility.VB6.PixelsToTwipsX(Screen.PrimaryScreen.Bounds.Width) - Compatibility.VB6.PixelsToTwipsX(Me.Width)) / 2)
 		
-		SSTab1.SelectedTab.Hide() ' Mono keeps the last page shown visible in a reused dialog
 		If haveCondition Then
 			' The dialog opens on the Condition tab only when the condition can be edited.
 			SSTab1.SelectedIndex = 0
