@@ -22,6 +22,7 @@ Friend Class clsGrafo
     ''' This holds the node currently shown at hover size, or Nothing when none is enlarged.
     ''' </summary>
     Private lastNodeEnhanced As AddFlow4Lib.afNode 'último node ampliado
+    Private lastShiftX, lastShiftY As Single 'desplazamiento del último node ampliado
     Private bValidating As Boolean
 
     Enum tipoNextLine
@@ -199,13 +200,13 @@ Friend Class clsGrafo
         'desactivamos efectos
         If lastNodeEnhanced IsNot Nothing Then
             With lastNodeEnhanced
-                ' This undoes the hover enlargement: 320 back to 160 and 80 added back on each
-                ' side. Example: a node at (500,500) sized 160 is shown at (420,420) sized 320,
-                ' and is restored here to (500,500).
+                ' This undoes the hover enlargement: 320 back to 160 and the shift taken added
+                ' back on each side. Example: a node at (500,500) sized 160 is shown at
+                ' (420,420) sized 320, and is restored here to (500,500).
                 .Width = 160
                 .Height = 160
-                .Left += 80
-                .Top += 80
+                .Left += lastShiftX
+                .Top += lastShiftY
             End With
             lastNodeEnhanced = Nothing
             ' Hover resizing is cosmetic. Clearing the flag keeps the shrink from counting as an
@@ -222,9 +223,11 @@ Friend Class clsGrafo
             With nodeX
                 w = .Left - 80
                 ' The shift is clamped at zero so an enlarged node near the edge never gets a
-                ' negative position.
+                ' negative position; the shift taken is kept for the restore.
+                lastShiftX = IIf(w > 0, 80, .Left)
                 .Left = IIf(w > 0, w, 0)
                 w = .Top - 80
+                lastShiftY = IIf(w > 0, 80, .Top)
                 .Top = IIf(w > 0, w, 0)
                 .Width = 320
                 .Height = 320
@@ -740,7 +743,9 @@ Friend Class clsGrafo
                 ElseIf nd.IsALabel(af.PointedNode) Then
                     'limitamos la posibilidad de cambio de título en outlabels
                     If Not af.ReadOnly Then
-                        af.PointedNode.Text = InputBox("Name", "Title", af.PointedNode.Text)
+                        ' Cancel gives an empty text, which keeps the name.
+                        Dim sName As String = InputBox("Name", "Title", af.PointedNode.Text)
+                        If Len(sName) Then af.PointedNode.Text = sName
                         Call DoValidate()
                     End If
                 End If

@@ -85,11 +85,13 @@ Friend Class clsLink
 
     Public Sub AssignTransNodeToLink(ByRef link As AddFlow4Lib.afLink)
         Dim transNode As AddFlow4Lib.afNode
+        Dim errNumber As Integer
 
         transNode = af.Nodes.Add(VB6.PixelsToTwipsX(1), VB6.PixelsToTwipsY(1), _
                                  VB6.PixelsToTwipsX(180), VB6.PixelsToTwipsY(140))
         ' Keeps trying "k1", "k2", ... until the diagram accepts the key; error 1002 moves on to
-        ' the next number and any other error is re-raised.
+        ' the next number and any other error is re-raised once error trapping is off (which
+        ' clears Err, so its number is kept first).
         Do
             ' KEY must be unique
             On Error Resume Next
@@ -98,7 +100,9 @@ Friend Class clsLink
             If Err.Number = 0 Then
                 Exit Do
             ElseIf Err.Number <> 1002 Then
-                Error Err.Number
+                errNumber = Err.Number
+                On Error GoTo 0
+                Error errNumber
             End If
         Loop
         On Error GoTo 0

@@ -32,7 +32,9 @@ Friend Class clsNode
         STA_ACTIONS_ENTRY = 3
         STA_ACTIONS_EXIT = 4
         STA_ACTIONS_ELSE = 5
-        STA_MAX_NUM_DATA = 6
+        STA_GEN_FUNCTION_ISIN = 6
+        STA_GEN_FUNCTION_GOTO = 7
+        STA_MAX_NUM_DATA = 8
     End Enum
 
     Public Enum tipoParamGraph
@@ -539,7 +541,7 @@ Friend Class clsNode
         Dim i As Integer
         Dim txt As String
 
-        ' An existing Tag is left untouched; a fresh one gets tokens A to F with all fields empty.
+        ' An existing Tag is left untouched; a fresh one gets tokens A to H with all fields empty.
         If Len(node.Tag) > 0 Then
             Logout("InitADataState: No esta vacío")
         Else
@@ -1009,8 +1011,10 @@ Friend Class clsNode
 
             If Err.Number Then                              'If it fails, try to add
                 If Not (Err.Number = 1002) And Not (Err.Number = 1003) Then
+                    ' On Error GoTo 0 clears Err, so its number is kept first.
+                    Dim errNumber As Integer = Err.Number
                     On Error GoTo 0
-                    Error Err.Number
+                    Error errNumber
                 Else
                     On Error GoTo 0
                     oGraphNode = af.Nodes.Add(1, 1, 1, 1)

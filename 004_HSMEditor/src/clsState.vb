@@ -482,8 +482,8 @@ Friend Class clsState
         If Not containerNode Is Nothing Then
             For Each link In containerNode.OutLinks
                 ' Rigid links are skipped here, as they are the same links RemoveAllAuxLinks
-                ' deletes. Only non-rigid out-links of this container become clsTransition
-                ' entries.
+                ' deletes. Only non-rigid out-links of this container that end at a state or an
+                ' AND become clsTransition entries.
                 If Not link.Rigid Then
                     ProcessTransition(link)
                 End If
@@ -520,6 +520,9 @@ Friend Class clsState
                     True)
             Else
                 Logout("ProcessTransition: Can't Process(.Dst)")
+                ' The entry is not kept, so no empty transition is counted.
+                nTrans = nTrans - 1
+                Exit Function
             End If
         End With
         Return trans(nTrans)

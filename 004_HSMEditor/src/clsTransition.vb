@@ -29,10 +29,12 @@ Friend Class clsTransition
         lPriority = priority
         sCondition = condition
         sMeallyAction = meallyAction
-        ' A state destination takes precedence. The AND key is stored only when stateDest is
-        ' empty. When both are empty, neither destination field nor bSelfEntryExit is changed.
+        ' A state destination takes precedence and clears an AND key stored before. The AND key
+        ' is stored only when stateDest is empty. When both are empty, neither destination field
+        ' nor bSelfEntryExit is changed.
         If Len(stateDest) <> 0 Then '-> Los estados tienen preferencia sobre los and 
             sStateDest = stateDest
+            sAndKeyName = vbNullString
             bSelfEntryExit = selfEntryExit
         Else
             If Len(andKeyName) <> 0 Then
@@ -46,8 +48,8 @@ Friend Class clsTransition
         ' Each field is written as a tag followed by its value passed through LeadingSpcCrLf. The
         ' priority is formatted as a plain number, so 2 becomes "2".
         GenTransList = "[Priority]" & modLib_StringHandling.LeadingSpcCrLf(CStr(VB6.Format(lPriority, "")), 1)
-        ' Neither branch of SetTransitionData clears the other destination field. Whenever an AND
-        ' key has been stored, it is written as the destination.
+        ' An AND key is kept only while no state destination was set after it, and is then written
+        ' as the destination.
         If Len(sAndKeyName) <> 0 Then
             GenTransList = GenTransList & "[Dest]" & modLib_StringHandling.LeadingSpcCrLf(sAndKeyName, 1)
         Else

@@ -28,11 +28,11 @@ Friend Class frmLib_LinkInstance
 		
 		mainFrm.FileOpen_Renamed(sFile)
 		
-		ShowWindow(Me.Handle.ToInt32, SW_SHOWNORMAL)
-		' Making the window topmost and then not topmost raises it without leaving it pinned above
-		' other windows.
-		SetWindowPos(Me.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, 67)
-		SetWindowPos(Me.Handle.ToInt32, HWND_NOTOPMOST, 0, 0, 0, 0, 67)
+		ShowWindow(mainFrm.Handle.ToInt32, SW_SHOWNORMAL)
+		' Making the main window topmost and then not topmost raises it without leaving it pinned
+		' above other windows.
+		SetWindowPos(mainFrm.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, 67)
+		SetWindowPos(mainFrm.Handle.ToInt32, HWND_NOTOPMOST, 0, 0, 0, 0, 67)
 		
 		
 		

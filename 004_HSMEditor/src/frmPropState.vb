@@ -266,6 +266,8 @@ Partial Friend Class frmPropState
         txtAccionInput.Text = nd.GetData(clsNode.tipoParamEstado_Process.STA_ACTIONS_ENTRY, node)
         txtAccionOutput.Text = nd.GetData(clsNode.tipoParamEstado_Process.STA_ACTIONS_EXIT, node)
         txtAccionElse.Text = nd.GetData(clsNode.tipoParamEstado_Process.STA_ACTIONS_ELSE, node)
+        chkGenFunctionIsIn.CheckState = IIf(nd.GetData(clsNode.tipoParamEstado_Process.STA_GEN_FUNCTION_ISIN, node) = "Y", CheckState.Checked, CheckState.Unchecked)
+        chkGenFunctionGoto.CheckState = IIf(nd.GetData(clsNode.tipoParamEstado_Process.STA_GEN_FUNCTION_GOTO, node) = "Y", CheckState.Checked, CheckState.Unchecked)
 
         ' memorizar el estado inicial
         MemorizeInitialState()
@@ -377,6 +379,8 @@ Partial Friend Class frmPropState
                 nd.PutData(txtAccionInput.Text, clsNode.tipoParamEstado_Process.STA_ACTIONS_ENTRY, node)
                 nd.PutData(txtAccionOutput.Text, clsNode.tipoParamEstado_Process.STA_ACTIONS_EXIT, node)
                 nd.PutData(txtAccionElse.Text, clsNode.tipoParamEstado_Process.STA_ACTIONS_ELSE, node)
+                nd.PutData(IIf(chkGenFunctionIsIn.CheckState = CheckState.Checked, "Y", "N"), clsNode.tipoParamEstado_Process.STA_GEN_FUNCTION_ISIN, node)
+                nd.PutData(IIf(chkGenFunctionGoto.CheckState = CheckState.Checked, "Y", "N"), clsNode.tipoParamEstado_Process.STA_GEN_FUNCTION_GOTO, node)
                 nd.PutData(txtIndice.Text, clsNode.tipoParamEstado_Process.STA_INDEX, node)
 
                 ' normaliza el texto asociado para mostrarlo

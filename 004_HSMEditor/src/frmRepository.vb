@@ -62,7 +62,7 @@ Friend Class frmRepository
 			defEdit = Not obj.readOnly
 		ElseIf Not txt Is Nothing Then 
 			obj = txt
-			defEdit = Not obj.locked
+			defEdit = Not obj.ReadOnly
 		End If
 		
 		' With no editor passed, or a read-only or locked one, nothing is searched and the dialog
@@ -97,7 +97,7 @@ Friend Class frmRepository
                 Select Case action
                     Case enumTipoNodo.INSERTAR
                         ' Insert also puts the name on the clipboard, just like Copy.
-                        obj.SelText = nombre
+                        If TypeOf obj Is System.Windows.Forms.TextBox Then obj.SelectedText = nombre Else obj.SelText = nombre
                         oDataObj.SetData(DataFormats.Text, nombre)
                         Clipboard.SetDataObject(oDataObj)
                     Case enumTipoNodo.COPIAR

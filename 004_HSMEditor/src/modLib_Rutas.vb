@@ -154,7 +154,9 @@ Module modLib_Rutas
 		Dim w As Integer
 		
 		w = InStrRev(sPathFile, ".")
-		' Cuts at the last dot anywhere in the string, e.g. "c:\d\f.hsm" gives "c:\d\f".
+		' Cuts at the last dot of the file name, e.g. "c:\d\f.hsm" gives "c:\d\f"; a name
+		' without one, such as "c:\d.x\f", is returned unchanged.
+		If w <= InStrRev(sPathFile, "\") Or w <= InStrRev(sPathFile, "/") Then w = Len(sPathFile) + 1
 		If w Then w = w - 1
 		FileSinExtension = Left(sPathFile, w)
 		

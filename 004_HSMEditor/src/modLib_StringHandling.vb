@@ -295,6 +295,7 @@ Module modLib_StringHandling
 		' Index 0 always stays empty; tokens start at 1, so UBound equals the token count.
 		Dim sReturn(0) As String
 		Dim bInsideBlank As Boolean
+		Dim bInsideQuotes As Boolean
 		Dim tmp As String
 		Dim retStrings() As String
 		Dim i As Short
@@ -311,8 +312,8 @@ Module modLib_StringHandling
 			cmdLine = Command()
 		End If
 
-		'delete all leading and trailing quotationmarks, if exist
-		tmp = RemoveQuotationMarks(cmdLine)
+		'quotationmarks are handled token by token below
+		tmp = cmdLine
 
 		'create the array with all tokens
 		j = CShort(Len(tmp))
@@ -321,10 +322,16 @@ Module modLib_StringHandling
 
 			Select Case (c)
 
-				' Tokens split on spaces and tabs only; quotes inside the text stay as ordinary
-				' characters.
+				' Tokens split on spaces and tabs outside quotes; a quote only switches quoting
+				' and is dropped, so "c:\my dir\a.hsm" is one token.
+				Case """"
+					bInsideQuotes = Not bInsideQuotes
 				Case (" "), vbTab  'are tokens separators so nothing more will be executed
-					bInsideBlank = False
+					If bInsideQuotes And bInsideBlank Then
+						sReturn(k) = sReturn(k) & c
+					Else
+						bInsideBlank = False
+					End If
 
 				Case Else  'these are the actual tokens to be included in the array
 					If bInsideBlank = False Then

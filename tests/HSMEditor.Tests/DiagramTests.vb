@@ -148,10 +148,20 @@ Public Class DiagramTests
                            d.txtIndice.Text = "2"
                            AnswerButton("OK")            ' reorganize the indexes
                            LeaveCtl(d.txtIndice)
+                           d.chkGenFunctionGoto.Checked = True
                            d.cmdValidar.PerformClick()
                        End Sub)
                 DoubleClick(Canvas(), 60, 40)
                 Assert.Equal({"2", "1"}, {Split(idle.Tag, Chr(8))(0), Split(second.Tag, Chr(8))(0)})
+                ' The generate-function boxes are kept with the state and shown again.
+                Dim boxes As Boolean() = Nothing
+                Answer(Sub(f)
+                           Dim d = CType(f, frmPropState)
+                           boxes = {d.chkGenFunctionIsIn.Checked, d.chkGenFunctionGoto.Checked}
+                           d.cmdCancelar.PerformClick()
+                       End Sub)
+                DoubleClick(Canvas(), 60, 40)
+                Assert.Equal({False, True}, boxes)
                 Answer(Sub(f)
                            Dim d = CType(f, frmPropProcess)
                            d.txtIndice.Text = "2"
@@ -161,6 +171,9 @@ Public Class DiagramTests
                 DoubleClick(Canvas(), 60, 130)
                 Assert.Equal({"#2", "#1"}, {NodeAtPx(10, 100).Text, NodeAtPx(250, 100).Text})
                 AnswerText("Stop")
+                DoubleClick(Canvas(), 35, 215)
+                Assert.Equal({"Stop"}, Texts(384))
+                AnswerButton("Cancel")                   ' a cancelled rename keeps the name
                 DoubleClick(Canvas(), 35, 215)
                 Assert.Equal({"Stop"}, Texts(384))
             End Sub)
@@ -352,6 +365,12 @@ Public Class DiagramTests
                 Assert.Equal({160, 150}, {CInt(ini.Width), CInt(ini.Left)})
                 Toolbar("und")                      ' the drawing is the last step
                 Assert.Equal(0, Kind(16).Count)
+                ' Near the edge the node moves less than 80 and goes back just as far.
+                DrawNode("ini", 2, 3, 12, 13)
+                Dim edge As AddFlow4Lib.afNode = NodeAtPx(2, 3)
+                Hover(Canvas(), 7, 8)
+                Hover(Canvas(), 300, 300)
+                Assert.Equal({30, 45}, {CInt(edge.Left), CInt(edge.Top)})
             End Sub)
     End Sub
 
@@ -361,6 +380,7 @@ Public Class DiagramTests
                 StartEmpty()
                 DrawNode("sta", 10, 10, 110, 70)
                 Dim names As String = Nothing, text As String = Nothing
+                Dim repository As frmRepository = Nothing
                 Answer(Sub(f)
                            Dim d = CType(f, frmPropState)
                            d.txtAccionInput.Text = "counter = limit + 1;"
@@ -372,6 +392,7 @@ Public Class DiagramTests
                            Dim editor = d.txtAccionMoore.Controls(0)
                            Answer(Sub(r)
                                       Dim rep = CType(r, frmRepository)
+                                      repository = rep
                                       names = String.Join(",", rep.cmbReposi.Items.Cast(Of String)())
                                       rep.cmbReposi.SelectedItem = "limit"
                                       rep.cmdInsert.PerformClick()
@@ -390,6 +411,14 @@ Public Class DiagramTests
                 Assert.Equal("counter,limit", names)
                 Assert.Equal("limit", text)
                 Assert.Equal("counter", Clipboard.GetText())
+                ' A plain text box takes the name as well.
+                Dim box As New TextBox
+                Answer(Sub(r)
+                           CType(r, frmRepository).cmbReposi.SelectedItem = "limit"
+                           CType(r, frmRepository).cmdInsert.PerformClick()
+                       End Sub)
+                repository.Edita(Nothing, box, 0)
+                Assert.Equal("limit", box.Text)
             End Sub)
     End Sub
 End Class

@@ -56,9 +56,7 @@ Public Class StartTests
     <InlineData("/tmp/nosuch.txt", 1, "ProcessCmdLine: Invalid command line")>
     Public Sub HelpSwitchOrBadArgumentShowsHelpBoxThenEnds(arg As String, boxes As Integer, logLine As String)
         Dim dir = LogFolder()
-        Dim psi As New ProcessStartInfo("mono", """" & GetType(frmMain).Assembly.Location & """ " & arg) With {.UseShellExecute = False, .WorkingDirectory = dir}
-        psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        Using p = Process.Start(psi)
+        Using p = StartProgram(dir, arg)
             Try
                 For i = 1 To boxes
                     Assert.True(X11.CloseWindow("Command line help"), "help box " & i & " not shown")
@@ -69,6 +67,26 @@ Public Class StartTests
             End Try
         End Using
         Assert.Contains(logLine, File.ReadAllText(Path.Combine(dir, "c:", "HSM.log")))
+    End Sub
+
+    ''' <summary>A quoted path with blanks is one argument, and a switch of the help text beside it still opens the file.</summary>
+    <Fact>
+    Public Sub StartWithAQuotedPathWithBlanksAndASwitchOpensThatDiagram()
+        Dim dir = LogFolder(), file = Path.Combine(dir, "my dir", "a b.hsm")
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        Run(Sub()
+                StartEmpty()
+                Doc().AddFlow1.SaveFile(file)
+            End Sub)
+        CloseAll()
+        Using p = StartProgram(dir, """" & file & """ /D+")
+            Try
+                Assert.True(X11.CloseWindow(" - [a b]"), "the diagram's window not shown")
+                Assert.True(p.WaitForExit(20000), "program did not end")
+            Finally
+                If Not p.HasExited Then p.Kill()
+            End Try
+        End Using
     End Sub
 
     <Fact>
@@ -82,6 +100,13 @@ Public Class StartTests
         End Try
         Assert.Contains("ProcessNewInstances: hFrm not found", File.ReadAllText(Path.Combine(dir, "c:", "HSM.log")))
     End Sub
+
+    ''' <summary>The real program, started by Mono in that working folder with that command line.</summary>
+    Private Shared Function StartProgram(dir As String, args As String) As Process
+        Dim psi As New ProcessStartInfo("mono", """" & GetType(frmMain).Assembly.Location & """ " & args) With {.UseShellExecute = False, .WorkingDirectory = dir}
+        psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        Return Process.Start(psi)
+    End Function
 
     ''' <summary>
     ''' A fresh working folder for the program's log: Mono 6.8 has no MONO_IOMAP, so c:\HSM.log is
@@ -113,7 +138,7 @@ Friend Module X11
         For i = 0 To n - 1
             Dim w = Marshal.ReadIntPtr(children, i * IntPtr.Size), name As IntPtr
             If XFetchName(d, w, name) <> 0 AndAlso name <> IntPtr.Zero Then
-                If Marshal.PtrToStringAnsi(name) = title Then found = w
+                If Marshal.PtrToStringAnsi(name).EndsWith(title) Then found = w
                 XFree(name)
             End If
         Next
@@ -121,7 +146,7 @@ Friend Module X11
         Return found
     End Function
 
-    ''' <summary>Waits up to 20 s for the window, sends it WM_DELETE_WINDOW and waits until it is gone.</summary>
+    ''' <summary>Waits up to 20 s for the window whose title ends so, sends it WM_DELETE_WINDOW and waits until it is gone.</summary>
     Public Function CloseWindow(title As String) As Boolean
         Dim d = XOpenDisplay(IntPtr.Zero)
         Try
