@@ -61,7 +61,7 @@ Friend Class clsCmdLine
                     If mainFrm.IsThisAValidFile(arg(i)) Then
                         fileToOpen = arg(i)
                         bFindFile = True
-                    ElseIf sTmp Like "/C" Or sTmp Like "/C[SPA]" Or sTmp = "/LS" Or sTmp = "/HL" Or sTmp = "/W" Or sTmp Like "/[OE]?*" Or sTmp Like "/D[+-]" Or sTmp Like "/AC[+-]" Then
+                    ElseIf sTmp = "/C" Or sTmp Like "/C[SPA]" Or sTmp = "/LS" Or sTmp = "/HL" Or sTmp = "/W" Or sTmp Like "/[OE]?*" Or sTmp Like "/D[+-]" Or sTmp Like "/AC[+-]" Then
                         ' Another switch of the help text: accepted, and the file still opens.
                     Else
                         Call HelpMessage()
