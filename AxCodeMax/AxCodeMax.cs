@@ -90,7 +90,7 @@ namespace AxCodeMax{
 				// when it already exists.
 				base.Enabled = value;
 				if (ocx != null)
-					ocx.Enabled = (bool)value;
+					ocx.Enabled = value;
 			}
 		}
 
@@ -139,7 +139,7 @@ namespace AxCodeMax{
 				// the control exists at that moment.
 				base.Text = value;
 				if (ocx != null)
-					ocx.Text = (string)value;
+					ocx.Text = value;
 			}
 		}
 
@@ -1494,7 +1494,7 @@ namespace AxCodeMax{
 		/// </summary>
 		internal bool RaiseOnShowProps(object sender, ICodeMaxEvents_ShowPropsEvent e){
 			if (ShowProps!= null){
-				 return (bool)ShowProps(sender, e);
+				 return ShowProps(sender, e);
 			}else{
 				 // The default when nobody handles the event.
 				 return false;
@@ -1527,7 +1527,7 @@ namespace AxCodeMax{
 		/// </summary>
 		internal bool RaiseOnClickEvent(object sender, ICodeMaxEvents_ClickEvent e){
 			if (ClickEvent!= null){
-				 return (bool)ClickEvent(sender, e);
+				 return ClickEvent(sender, e);
 			}else{
 				 return false;
 			}
@@ -1535,7 +1535,7 @@ namespace AxCodeMax{
 
 		internal bool RaiseOnDblClick(object sender, ICodeMaxEvents_DblClickEvent e){
 			if (DblClick!= null){
-				 return (bool)DblClick(sender, e);
+				 return DblClick(sender, e);
 			}else{
 				 return false;
 			}
@@ -1547,7 +1547,7 @@ namespace AxCodeMax{
 
 		internal bool RaiseOnReturn(object sender, ICodeMaxEvents_ReturnEvent e){
 			if (Return!= null){
-				 return (bool)Return(sender, e);
+				 return Return(sender, e);
 			}else{
 				 return false;
 			}
@@ -1555,7 +1555,7 @@ namespace AxCodeMax{
 
 		internal bool RaiseOnRClick(object sender, ICodeMaxEvents_RClickEvent e){
 			if (RClick!= null){
-				 return (bool)RClick(sender, e);
+				 return RClick(sender, e);
 			}else{
 				 return false;
 			}
@@ -1567,7 +1567,7 @@ namespace AxCodeMax{
 
 		internal bool RaiseOnCmdFailure(object sender, ICodeMaxEvents_CmdFailureEvent e){
 			if (CmdFailure!= null){
-				 return (bool)CmdFailure(sender, e);
+				 return CmdFailure(sender, e);
 			}else{
 				 return false;
 			}
@@ -1583,7 +1583,7 @@ namespace AxCodeMax{
 		/// </summary>
 		internal bool RaiseOnKeyDownEvent(object sender, ICodeMaxEvents_KeyDownEvent e){
 			if (KeyDownEvent!= null){
-				 return (bool)KeyDownEvent(sender, e);
+				 return KeyDownEvent(sender, e);
 			}else{
 				 return false;
 			}
@@ -1591,7 +1591,7 @@ namespace AxCodeMax{
 
 		internal bool RaiseOnKeyUpEvent(object sender, ICodeMaxEvents_KeyUpEvent e){
 			if (KeyUpEvent!= null){
-				 return (bool)KeyUpEvent(sender, e);
+				 return KeyUpEvent(sender, e);
 			}else{
 				 return false;
 			}
@@ -1599,7 +1599,7 @@ namespace AxCodeMax{
 
 		internal bool RaiseOnKeyPressEvent(object sender, ICodeMaxEvents_KeyPressEvent e){
 			if (KeyPressEvent!= null){
-				 return (bool)KeyPressEvent(sender, e);
+				 return KeyPressEvent(sender, e);
 			}else{
 				 return false;
 			}
@@ -1611,7 +1611,7 @@ namespace AxCodeMax{
 		/// </summary>
 		internal bool RaiseOnMouseDownEvent(object sender, ICodeMaxEvents_MouseDownEvent e){
 			if (MouseDownEvent!= null){
-				 return (bool)MouseDownEvent(sender, e);
+				 return MouseDownEvent(sender, e);
 			}else{
 				 return false;
 			}
@@ -1619,7 +1619,7 @@ namespace AxCodeMax{
 
 		internal bool RaiseOnMouseMoveEvent(object sender, ICodeMaxEvents_MouseMoveEvent e){
 			if (MouseMoveEvent!= null){
-				 return (bool)MouseMoveEvent(sender, e);
+				 return MouseMoveEvent(sender, e);
 			}else{
 				 return false;
 			}
@@ -1627,7 +1627,7 @@ namespace AxCodeMax{
 
 		internal bool RaiseOnMouseUpEvent(object sender, ICodeMaxEvents_MouseUpEvent e){
 			if (MouseUpEvent!= null){
-				 return (bool)MouseUpEvent(sender, e);
+				 return MouseUpEvent(sender, e);
 			}else{
 				 return false;
 			}
@@ -1642,7 +1642,7 @@ namespace AxCodeMax{
 		/// </summary>
 		internal bool RaiseOnFindWrapped(object sender, ICodeMaxEvents_FindWrappedEvent e){
 			if (FindWrapped!= null){
-				 return (bool)FindWrapped(sender, e);
+				 return FindWrapped(sender, e);
 			}else{
 				 return false;
 			}
