@@ -437,8 +437,7 @@ namespace AxCodeMax
 		public virtual bool ShowProps(CodeMax.CodeMax control)
 		{
 			ICodeMaxEvents_ShowPropsEvent e = new ICodeMaxEvents_ShowPropsEvent(control);
-			bool x = parent.RaiseOnShowProps(parent, e);
-			return x;
+			return parent.RaiseOnShowProps(parent, e);
 		}
 		public virtual void PropsChange(CodeMax.CodeMax control)
 		{
@@ -472,14 +471,12 @@ namespace AxCodeMax
 		public virtual bool Click(CodeMax.CodeMax control)
 		{
 			ICodeMaxEvents_ClickEvent e = new ICodeMaxEvents_ClickEvent(control);
-			bool x = parent.RaiseOnClickEvent(parent, e);
-			return x;
+			return parent.RaiseOnClickEvent(parent, e);
 		}
 		public virtual bool DblClick(CodeMax.CodeMax control)
 		{
 			ICodeMaxEvents_DblClickEvent e = new ICodeMaxEvents_DblClickEvent(control);
-			bool x = parent.RaiseOnDblClick(parent, e);
-			return x;
+			return parent.RaiseOnDblClick(parent, e);
 		}
 		public virtual void RDblClick(CodeMax.CodeMax control)
 		{
@@ -489,14 +486,12 @@ namespace AxCodeMax
 		public virtual bool Return(CodeMax.CodeMax control)
 		{
 			ICodeMaxEvents_ReturnEvent e = new ICodeMaxEvents_ReturnEvent(control);
-			bool x = parent.RaiseOnReturn(parent, e);
-			return x;
+			return parent.RaiseOnReturn(parent, e);
 		}
 		public virtual bool RClick(CodeMax.CodeMax control)
 		{
 			ICodeMaxEvents_RClickEvent e = new ICodeMaxEvents_RClickEvent(control);
-			bool x = parent.RaiseOnRClick(parent, e);
-			return x;
+			return parent.RaiseOnRClick(parent, e);
 		}
 		/// <summary>
 		/// The line number and item data are copied into the event as given, with no range check. A
@@ -526,8 +521,7 @@ namespace AxCodeMax
 		                                                , lErrCode);
 			// The handler's answer for the failed command goes straight back to the editor as the
 			// return value.
-			bool x = parent.RaiseOnCmdFailure(parent, e);
-			return x;
+			return parent.RaiseOnCmdFailure(parent, e);
 		}
 		public virtual void RegisteredCmd(CodeMax.CodeMax control, CodeMax.cmCommand lCmd)
 		{
@@ -548,8 +542,7 @@ namespace AxCodeMax
 		                                                , shift);
 			// The bool from the wrapper is the only thing returned. Changing e.keyCode or e.shift
 			// in a handler does not alter the key the editor processes.
-			bool x = parent.RaiseOnKeyDownEvent(parent, e);
-			return x;
+			return parent.RaiseOnKeyDownEvent(parent, e);
 		}
 		public virtual bool KeyUp(CodeMax.CodeMax control
 		            , int keyCode
@@ -558,8 +551,7 @@ namespace AxCodeMax
 			ICodeMaxEvents_KeyUpEvent e = new ICodeMaxEvents_KeyUpEvent (control
 		                                                , keyCode
 		                                                , shift);
-			bool x = parent.RaiseOnKeyUpEvent(parent, e);
-			return x;
+			return parent.RaiseOnKeyUpEvent(parent, e);
 		}
 		/// <summary>
 		/// keyAscii is forwarded as received, with no range check or character conversion.
@@ -571,13 +563,8 @@ namespace AxCodeMax
 			ICodeMaxEvents_KeyPressEvent e = new ICodeMaxEvents_KeyPressEvent (control
 		                                                , keyAscii
 		                                                , shift);
-			bool x = parent.RaiseOnKeyPressEvent(parent, e);
-			return x;
+			return parent.RaiseOnKeyPressEvent(parent, e);
 		}
-		/// <summary>
-		/// The result is held in a local called af because x and y are already parameter names
-		/// here. Renaming it to x, as the other methods do, would not compile.
-		/// </summary>
 		public virtual bool MouseDown(CodeMax.CodeMax control
 		            , int button
 		            , int shift
@@ -591,8 +578,7 @@ namespace AxCodeMax
 		                                                , y);
 			// The mouse coordinates reach handlers exactly as the editor supplied them, with no
 			// translation to another coordinate space.
-			bool af = parent.RaiseOnMouseDownEvent(parent, e);
-			return af;
+			return parent.RaiseOnMouseDownEvent(parent, e);
 		}
 		public virtual bool MouseMove(CodeMax.CodeMax control
 		            , int button
@@ -605,8 +591,7 @@ namespace AxCodeMax
 		                                                , shift
 		                                                , x
 		                                                , y);
-			bool af = parent.RaiseOnMouseMoveEvent(parent, e);
-			return af;
+			return parent.RaiseOnMouseMoveEvent(parent, e);
 		}
 		public virtual bool MouseUp(CodeMax.CodeMax control
 		            , int button
@@ -619,8 +604,7 @@ namespace AxCodeMax
 		                                                , shift
 		                                                , x
 		                                                , y);
-			bool af = parent.RaiseOnMouseUpEvent(parent, e);
-			return af;
+			return parent.RaiseOnMouseUpEvent(parent, e);
 		}
 		public virtual void OvertypeChange(CodeMax.CodeMax control)
 		{
@@ -639,8 +623,7 @@ namespace AxCodeMax
 		                                                , lCmd
 		                                                , bForward);
 			// The wrapper's answer to the wrap-around is returned to the editor unchanged.
-			bool x = parent.RaiseOnFindWrapped(parent, e);
-			return x;
+			return parent.RaiseOnFindWrapped(parent, e);
 		}
 	}
 	// define the delgates
