@@ -145,7 +145,7 @@ namespace CodeMax {
     [System.Runtime.InteropServices.GuidAttribute("ECEDB959-AC41-11D2-AB20-000000000000")]
     [System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
     [System.Reflection.DefaultMemberAttribute("Change")]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4096)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface ICodeMaxEvents {
         /// <summary>
@@ -333,7 +333,7 @@ namespace CodeMax {
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("ECEDB958-AC41-11D2-AB20-000000000000")]
     [System.Reflection.DefaultMemberAttribute("FindMRUList")]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4160)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface IGlobals {
         
@@ -484,7 +484,7 @@ namespace CodeMax {
     /// </summary>
     [System.Runtime.InteropServices.GuidAttribute("ECEDB952-AC41-11D2-AB20-000000000000")]
     [System.Reflection.DefaultMemberAttribute("StartLineNo")]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4160)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDual | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.ComImportAttribute()]
     public interface IRange {
         
