@@ -79,149 +79,149 @@ namespace CodeMax
         /// </summary>
         public int m_dwCookie;
 
-        public void Change(global::CodeMax.CodeMax a)
+        public void Change(global::CodeMax.CodeMax Control)
         {
             // Checking the field before the call keeps a null delegate from throwing into the
             // control. The field is read twice, though, so clearing it on another thread between
             // the check and the call could still fail.
             if ((this.m_ChangeDelegate != null))
             {
-                this.m_ChangeDelegate(a);
+                this.m_ChangeDelegate(Control);
             }
         }
 
-        public void HScroll(global::CodeMax.CodeMax a)
+        public void HScroll(global::CodeMax.CodeMax Control)
         {
             if ((this.m_HScrollDelegate != null))
             {
-                this.m_HScrollDelegate(a);
+                this.m_HScrollDelegate(Control);
             }
         }
 
-        public void VScroll(global::CodeMax.CodeMax a)
+        public void VScroll(global::CodeMax.CodeMax Control)
         {
             if ((this.m_VScrollDelegate != null))
             {
-                this.m_VScrollDelegate(a);
+                this.m_VScrollDelegate(Control);
             }
         }
 
-        public void SelChange(global::CodeMax.CodeMax a)
+        public void SelChange(global::CodeMax.CodeMax Control)
         {
             if ((this.m_SelChangeDelegate != null))
             {
-                this.m_SelChangeDelegate(a);
+                this.m_SelChangeDelegate(Control);
             }
         }
 
-        public void ViewChange(global::CodeMax.CodeMax a)
+        public void ViewChange(global::CodeMax.CodeMax Control)
         {
             if ((this.m_ViewChangeDelegate != null))
             {
-                this.m_ViewChangeDelegate(a);
+                this.m_ViewChangeDelegate(Control);
             }
         }
 
-        public void ModifiedChange(global::CodeMax.CodeMax a)
+        public void ModifiedChange(global::CodeMax.CodeMax Control)
         {
             if ((this.m_ModifiedChangeDelegate != null))
             {
-                this.m_ModifiedChangeDelegate(a);
+                this.m_ModifiedChangeDelegate(Control);
             }
         }
 
-        public bool ShowProps(global::CodeMax.CodeMax a)
+        public bool ShowProps(global::CodeMax.CodeMax Control)
         {
             // When no handler is registered, this returns false and never touches the second
             // operand. The same rule holds for every bool-returning event here, so an unhandled
             // event always reports false to the control.
             return ((this.m_ShowPropsDelegate != null) 
-                        && this.m_ShowPropsDelegate(a));
+                        && this.m_ShowPropsDelegate(Control));
         }
 
-        public void PropsChange(global::CodeMax.CodeMax a)
+        public void PropsChange(global::CodeMax.CodeMax Control)
         {
             if ((this.m_PropsChangeDelegate != null))
             {
-                this.m_PropsChangeDelegate(a);
+                this.m_PropsChangeDelegate(Control);
             }
         }
 
-        public void Create(global::CodeMax.CodeMax a)
+        public void Create(global::CodeMax.CodeMax Control)
         {
             if ((this.m_CreateDelegate != null))
             {
-                this.m_CreateDelegate(a);
+                this.m_CreateDelegate(Control);
             }
         }
 
-        public void Destroy(global::CodeMax.CodeMax a)
+        public void Destroy(global::CodeMax.CodeMax Control)
         {
             if ((this.m_DestroyDelegate != null))
             {
-                this.m_DestroyDelegate(a);
+                this.m_DestroyDelegate(Control);
             }
         }
 
-        public void SetFocus(global::CodeMax.CodeMax a)
+        public void SetFocus(global::CodeMax.CodeMax Control)
         {
             if ((this.m_SetFocusDelegate != null))
             {
-                this.m_SetFocusDelegate(a);
+                this.m_SetFocusDelegate(Control);
             }
         }
 
-        public void KillFocus(global::CodeMax.CodeMax a)
+        public void KillFocus(global::CodeMax.CodeMax Control)
         {
             if ((this.m_KillFocusDelegate != null))
             {
-                this.m_KillFocusDelegate(a);
+                this.m_KillFocusDelegate(Control);
             }
         }
 
-        public bool Click(global::CodeMax.CodeMax a)
+        public bool Click(global::CodeMax.CodeMax Control)
         {
             // If the handler is null, Click reports false. The result is exactly what the handler
             // returns, with no other logic added.
             return ((this.m_ClickDelegate != null) 
-                        && this.m_ClickDelegate(a));
+                        && this.m_ClickDelegate(Control));
         }
 
-        public bool DblClick(global::CodeMax.CodeMax a)
+        public bool DblClick(global::CodeMax.CodeMax Control)
         {
             return ((this.m_DblClickDelegate != null) 
-                        && this.m_DblClickDelegate(a));
+                        && this.m_DblClickDelegate(Control));
         }
 
-        public void RDblClick(global::CodeMax.CodeMax a)
+        public void RDblClick(global::CodeMax.CodeMax Control)
         {
             if ((this.m_RDblClickDelegate != null))
             {
-                this.m_RDblClickDelegate(a);
+                this.m_RDblClickDelegate(Control);
             }
         }
 
-        public bool Return(global::CodeMax.CodeMax a)
+        public bool Return(global::CodeMax.CodeMax Control)
         {
             return ((this.m_ReturnDelegate != null) 
-                        && this.m_ReturnDelegate(a));
+                        && this.m_ReturnDelegate(Control));
         }
 
-        public bool RClick(global::CodeMax.CodeMax a)
+        public bool RClick(global::CodeMax.CodeMax Control)
         {
             return ((this.m_RClickDelegate != null) 
-                        && this.m_RClickDelegate(a));
+                        && this.m_RClickDelegate(Control));
         }
 
         /// <summary>
         /// The two int arguments are passed to the handler exactly as received. Nothing here checks
         /// or changes them.
         /// </summary>
-        public void DeleteLine(global::CodeMax.CodeMax a, int b, int c)
+        public void DeleteLine(global::CodeMax.CodeMax Control, int lLine, int lItemData)
         {
             if ((this.m_DeleteLineDelegate != null))
             {
-                this.m_DeleteLineDelegate(a, b, c);
+                this.m_DeleteLineDelegate(Control, lLine, lItemData);
             }
         }
 
@@ -229,17 +229,17 @@ namespace CodeMax
         /// The command and error values from the control go to the handler unchanged. If no handler
         /// is registered, the failure is reported as false.
         /// </summary>
-        public bool CmdFailure(global::CodeMax.CodeMax a, global::CodeMax.cmCommand b, global::CodeMax.cmCommandErr c)
+        public bool CmdFailure(global::CodeMax.CodeMax Control, global::CodeMax.cmCommand lCmd, global::CodeMax.cmCommandErr lErrCode)
         {
             return ((this.m_CmdFailureDelegate != null) 
-                        && this.m_CmdFailureDelegate(a, b, c));
+                        && this.m_CmdFailureDelegate(Control, lCmd, lErrCode));
         }
 
-        public void RegisteredCmd(global::CodeMax.CodeMax a, global::CodeMax.cmCommand b)
+        public void RegisteredCmd(global::CodeMax.CodeMax Control, global::CodeMax.cmCommand lCmd)
         {
             if ((this.m_RegisteredCmdDelegate != null))
             {
-                this.m_RegisteredCmdDelegate(a, b);
+                this.m_RegisteredCmdDelegate(Control, lCmd);
             }
         }
 
@@ -247,51 +247,51 @@ namespace CodeMax
         /// KeyDown, KeyUp and KeyPress follow the same rule: with no handler, the result is false.
         /// The two int arguments are passed along without being interpreted.
         /// </summary>
-        public bool KeyDown(global::CodeMax.CodeMax a, int b, int c)
+        public bool KeyDown(global::CodeMax.CodeMax Control, int KeyCode, int Shift)
         {
             return ((this.m_KeyDownDelegate != null) 
-                        && this.m_KeyDownDelegate(a, b, c));
+                        && this.m_KeyDownDelegate(Control, KeyCode, Shift));
         }
 
-        public bool KeyUp(global::CodeMax.CodeMax a, int b, int c)
+        public bool KeyUp(global::CodeMax.CodeMax Control, int KeyCode, int Shift)
         {
             return ((this.m_KeyUpDelegate != null) 
-                        && this.m_KeyUpDelegate(a, b, c));
+                        && this.m_KeyUpDelegate(Control, KeyCode, Shift));
         }
 
-        public bool KeyPress(global::CodeMax.CodeMax a, int b, int c)
+        public bool KeyPress(global::CodeMax.CodeMax Control, int KeyAscii, int Shift)
         {
             return ((this.m_KeyPressDelegate != null) 
-                        && this.m_KeyPressDelegate(a, b, c));
+                        && this.m_KeyPressDelegate(Control, KeyAscii, Shift));
         }
 
         /// <summary>
         /// MouseDown, MouseMove and MouseUp pass all four ints to the handler unchanged. With no
         /// handler, each returns false.
         /// </summary>
-        public bool MouseDown(global::CodeMax.CodeMax a, int b, int c, int d, int e)
+        public bool MouseDown(global::CodeMax.CodeMax Control, int Button, int Shift, int X, int Y)
         {
             return ((this.m_MouseDownDelegate != null) 
-                        && this.m_MouseDownDelegate(a, b, c, d, e));
+                        && this.m_MouseDownDelegate(Control, Button, Shift, X, Y));
         }
 
-        public bool MouseMove(global::CodeMax.CodeMax a, int b, int c, int d, int e)
+        public bool MouseMove(global::CodeMax.CodeMax Control, int Button, int Shift, int X, int Y)
         {
             return ((this.m_MouseMoveDelegate != null) 
-                        && this.m_MouseMoveDelegate(a, b, c, d, e));
+                        && this.m_MouseMoveDelegate(Control, Button, Shift, X, Y));
         }
 
-        public bool MouseUp(global::CodeMax.CodeMax a, int b, int c, int d, int e)
+        public bool MouseUp(global::CodeMax.CodeMax Control, int Button, int Shift, int X, int Y)
         {
             return ((this.m_MouseUpDelegate != null) 
-                        && this.m_MouseUpDelegate(a, b, c, d, e));
+                        && this.m_MouseUpDelegate(Control, Button, Shift, X, Y));
         }
 
-        public void OvertypeChange(global::CodeMax.CodeMax a)
+        public void OvertypeChange(global::CodeMax.CodeMax Control)
         {
             if ((this.m_OvertypeChangeDelegate != null))
             {
-                this.m_OvertypeChangeDelegate(a);
+                this.m_OvertypeChangeDelegate(Control);
             }
         }
 
@@ -299,10 +299,10 @@ namespace CodeMax
         /// The bool argument goes straight to the handler. A missing handler gives false, whatever
         /// that argument holds.
         /// </summary>
-        public bool FindWrapped(global::CodeMax.CodeMax a, global::CodeMax.cmCommand b, bool c)
+        public bool FindWrapped(global::CodeMax.CodeMax Control, global::CodeMax.cmCommand lCmd, bool bForward)
         {
             return ((this.m_FindWrappedDelegate != null) 
-                        && this.m_FindWrappedDelegate(a, b, c));
+                        && this.m_FindWrappedDelegate(Control, lCmd, bForward));
         }
         
         /// <summary>
