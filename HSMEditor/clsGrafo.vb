@@ -203,8 +203,8 @@ Friend Class clsGrafo
                 ' This undoes the hover enlargement: 320 back to 160 and the shift taken added
                 ' back on each side. Example: a node at (500,500) sized 160 is shown at
                 ' (420,420) sized 320, and is restored here to (500,500).
-                .Width = 160
-                .Height = 160
+                .Width = SMALL_NODE_W_H
+                .Height = SMALL_NODE_W_H
                 .Left += lastShiftX
                 .Top += lastShiftY
             End With
@@ -221,16 +221,16 @@ Friend Class clsGrafo
             undRed.StoreGraphChanges()
 
             With nodeX
-                w = .Left - 80
+                w = .Left - SMALL_NODE_W_H_d2
                 ' The shift is clamped at zero so an enlarged node near the edge never gets a
                 ' negative position; the shift taken is kept for the restore.
-                lastShiftX = IIf(w > 0, 80, .Left)
+                lastShiftX = IIf(w > 0, SMALL_NODE_W_H_d2, .Left)
                 .Left = IIf(w > 0, w, 0)
-                w = .Top - 80
-                lastShiftY = IIf(w > 0, 80, .Top)
+                w = .Top - SMALL_NODE_W_H_d2
+                lastShiftY = IIf(w > 0, SMALL_NODE_W_H_d2, .Top)
                 .Top = IIf(w > 0, w, 0)
-                .Width = 320
-                .Height = 320
+                .Width = SMALL_NODE_W_H_p2
+                .Height = SMALL_NODE_W_H_p2
             End With
             lastNodeEnhanced = nodeX
             af.SetChangedFlag(False) 'para que el control no me lo guarde en el undo-redo

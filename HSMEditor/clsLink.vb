@@ -421,7 +421,7 @@ Friend Class clsLink
                 .DrawColor = Convert.ToUInt32(&HFF0000)
                 .DrawStyle = CType(0, AddFlow4Lib.DrawStyleConstants)
             Else
-                .DrawColor = Convert.ToUInt32(&H7F00)
+                .DrawColor = Convert.ToUInt32(LINK_NOT_ENTRY_EXIT)
                 .DrawStyle = CType(2, AddFlow4Lib.DrawStyleConstants)
             End If
         End With
@@ -432,8 +432,8 @@ Friend Class clsLink
                 If Len(stringToShow) = 0 Then
                     .Text = Nothing
                     .DrawStyle = CType(0, AddFlow4Lib.DrawStyleConstants)
-                    .Width = 180
-                    .Height = 140
+                    .Width = MIN_NODE_WIDTH
+                    .Height = MIN_NODE_HEIGHT
                 Else
                     .Text = stringToShow
                     .DrawStyle = CType(5, AddFlow4Lib.DrawStyleConstants)
@@ -483,23 +483,23 @@ Friend Class clsLink
                     previusPoint = .Item(i - 1)
                     nextPoint = .Item(i + 1)
                     ' Buscamos el que esta mas cerca.
-                    If Math.Abs(previusPoint.x - C.x) < 75 Then
+                    If Math.Abs(previusPoint.x - C.x) < MIN_TO_ADJUST_POLYLINE Then
                         C.x = previusPoint.x
                         .Item(i) = C
                         previusPoint = .Item(i - 1)
                         If Not previusPoint.x = C.x And i = 1 Then MoveX = True
-                    ElseIf Math.Abs(nextPoint.x - C.x) < 75 Then
+                    ElseIf Math.Abs(nextPoint.x - C.x) < MIN_TO_ADJUST_POLYLINE Then
                         C.x = nextPoint.x
                         .Item(i) = C
                         nextPoint = .Item(i + 1)
                         If Not nextPoint.x = C.x And i = .Count - 2 Then MoveX = True
                     End If
-                    If Math.Abs(previusPoint.y - C.y) < 75 Then
+                    If Math.Abs(previusPoint.y - C.y) < MIN_TO_ADJUST_POLYLINE Then
                         C.y = previusPoint.y
                         .Item(i) = C
                         previusPoint = .Item(i - 1)
                         If Not previusPoint.y = C.y And i = 1 Then MoveX = True
-                    ElseIf Math.Abs(nextPoint.y - C.y) < 75 Then
+                    ElseIf Math.Abs(nextPoint.y - C.y) < MIN_TO_ADJUST_POLYLINE Then
                         C.y = nextPoint.y
                         .Item(i) = C
                         nextPoint = .Item(i + 1)
@@ -548,7 +548,7 @@ Friend Class clsLink
         ' Integer.MaxValue means "nothing to insert" and also marks "no link left" in the search
         ' loop below.
         If transitionToInsert Is Nothing Then
-            priority = &H7FFFFFFF
+            priority = MAX_LONG
         Else
             priority = CInt(Val(GetData(tipoLink.LNK_PRIORITY, transitionToInsert)))
         End If
@@ -558,7 +558,7 @@ Friend Class clsLink
         Next
 
         Do
-            priorityFound = &H7FFFFFFF
+            priorityFound = MAX_LONG
             For Each linkWaiting In nodeBase.OutLinks
                 If linkWaiting.Marked Then
                     i = CInt(Val(GetData(tipoLink.LNK_PRIORITY, linkWaiting)))
@@ -571,12 +571,12 @@ Friend Class clsLink
                 End If
             Next
 
-            If priorityFound = &H7FFFFFFF Then Exit Do
+            If priorityFound = MAX_LONG Then Exit Do
             ' The inserted link wins a tie once: with A=1, B=2 and inserted N=2, the result is
             ' A=1, N=2, B=3.
             If priorityFound = priority Then
                 linkFound = transitionToInsert
-                priority = &H7FFFFFFF
+                priority = MAX_LONG
             End If
             nextPriority = nextPriority + 1
             ' Renumbers to 1, 2, 3, ... with no gaps, in ascending order of the old priorities.

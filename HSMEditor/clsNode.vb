@@ -370,7 +370,7 @@ Friend Class clsNode
                     .Alignment = 3
 
                     .Shape = 51
-                    .DrawColor = &HFF7FFF      'value of pink
+                    .DrawColor = PROCESS_NODE_DRAW_COLOR      'value of pink
                     .DrawWidth = 0
                     .Transparent = True
                     .DrawStyle = 2
@@ -391,9 +391,9 @@ Friend Class clsNode
             With node
                 .UserData = tipoNodo.NOD_INITIAL
                 .Shape = 62 'valor contants de bola
-                .Width = 160
-                .Height = 160
-                .DrawColor = &HFF       'value of red
+                .Width = SMALL_NODE_W_H
+                .Height = SMALL_NODE_W_H
+                .DrawColor = INIT_NODE_DRAW_COLOR       'value of red
                 .DrawWidth = 0
                 .Transparent = False
                 .Sizeable = False
@@ -411,9 +411,9 @@ Friend Class clsNode
                 .Font = CObj(VB6.FontChangeName(CObj(.Font), "Arial"))
                 .Font = CObj(VB6.FontChangeSize(CObj(.Font), 7))
                 .Text = "H"
-                .Width = 160
-                .Height = 160
-                .DrawColor = &HFF       'value of red
+                .Width = SMALL_NODE_W_H
+                .Height = SMALL_NODE_W_H
+                .DrawColor = INIT_NODE_DRAW_COLOR       'value of red
                 .DrawWidth = 0
                 .Alignment = 7
                 .Transparent = False
@@ -431,8 +431,8 @@ Friend Class clsNode
                 .UserData = tipoNodo.NOD_TRANSITION
                 .AutoSize = 3
                 .DrawStyle = 0
-                .DrawColor = &HCFCFCF       'value of gray
-                .ForeColor = &H3F007F
+                .DrawColor = TRANSITION_NODE_DRAW_COLOR       'value of gray
+                .ForeColor = TRANSITION_NODE_FORE_COLOR
                 .Shape = 1
                 .Transparent = False
                 .Selectable = False
@@ -455,19 +455,19 @@ Friend Class clsNode
                     If IsOutLabel Then
                         .UserData = tipoNodo.NOD_IN_LABEL Or tipoNodo.NOD_OUT_LABEL
                         'value of yellow/green
-                        .FillColor = &HCFCF
+                        .FillColor = LABEL_UNDET_NODE_FILL_COLOR
                     Else
                         .UserData = tipoNodo.NOD_IN_LABEL
                         'value of yellow
-                        .FillColor = &HFFDF
+                        .FillColor = LABEL_IN_NODE_FILL_COLOR
                     End If
                 ElseIf IsOutLabel Then
                     .UserData = tipoNodo.NOD_OUT_LABEL
                     'value of green
-                    .FillColor = &HDFFF
+                    .FillColor = LABEL_OUT_NODE_FILL_COLOR
                 End If
                 .Shape = 1
-                .DrawColor = &HA0A0A0   'valor de gris
+                .DrawColor = LABEL_NODE_DRAW_COLOR   'valor de gris
                 .Transparent = False
                 .DrawWidth = 0
                 .AutoSize = 3
@@ -485,7 +485,7 @@ Friend Class clsNode
             With node
                 .UserData = tipoNodo.NOD_TEXT
                 .Shape = 1
-                .DrawColor = &HFF00      'value of green 
+                .DrawColor = REMARK_NODE_DRAW_COLOR      'value of green 
                 .DrawWidth = 0
                 .Logical = False         ' si se desea que sea logitic o no
                 .EditMode = 1
@@ -501,9 +501,9 @@ Friend Class clsNode
             With node
                 .UserData = tipoNodo.NOD_AND
                 .Shape = 66  'valor  constants de Estrella
-                .Width = 160
-                .Height = 160
-                .DrawColor = &H0
+                .Width = SMALL_NODE_W_H
+                .Height = SMALL_NODE_W_H
+                .DrawColor = AND_NODE_DRAW_COLOR
                 .Transparent = False
                 .DrawWidth = 0
                 .Sizeable = False
@@ -808,8 +808,8 @@ Friend Class clsNode
     ''' </summary>
     Private Sub LimitMinNodesize(ByRef node As AddFlow4Lib.afNode)
         With node
-            If .Width < 180 Then .Width = 180
-            If .height < 140 Then .height = 140
+            If .Width < MIN_NODE_WIDTH Then .Width = MIN_NODE_WIDTH
+            If .height < MIN_NODE_HEIGHT Then .height = MIN_NODE_HEIGHT
         End With
     End Sub
 

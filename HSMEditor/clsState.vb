@@ -151,21 +151,21 @@ Friend Class clsState
             If nd.IsAState(node) Then
                 ' si ya es un estado
                 nd.SetAsState(node)
-                node.DrawColor = 16711680
+                node.DrawColor = STATE_NODE_DRAW_COLOR
                 node.DrawWidth = 0
             ElseIf nd.IsAProcess(node) Then
-                node.DrawColor = 16744447
+                node.DrawColor = PROCESS_NODE_DRAW_COLOR
                 node.DrawWidth = 0
             ElseIf nd.IsAInitialNode(node) Then
-                node.DrawColor = 255
+                node.DrawColor = INIT_NODE_DRAW_COLOR
                 node.DrawWidth = 0
             ElseIf nd.IsAnAnd(node) Then
-                node.DrawColor = 0
+                node.DrawColor = AND_NODE_DRAW_COLOR
                 node.DrawWidth = 0
             ElseIf nd.IsALabel(node) Then
                 ' test if there're virtual Ands that have remained from previous validations
                 nd.RemoveVirtualAnd(node)
-                node.DrawColor = 10526880
+                node.DrawColor = LABEL_NODE_DRAW_COLOR
                 node.DrawWidth = 0
             End If
         Next
@@ -186,8 +186,8 @@ Friend Class clsState
                             ' Each pair is visited in both orders. Exit For stops at the first
                             ' overlap found for childNode, which is then flagged.
                             If sh.Intersection(node, childNode) Then
-                                childNode.DrawColor = 32639
-                                childNode.DrawWidth = 4
+                                childNode.DrawColor = ERROR_COLOR
+                                childNode.DrawWidth = ERROR_WIDTH
                                 CheckCrossedStates = False
                                 Exit For
                             End If
@@ -208,8 +208,8 @@ Friend Class clsState
                     ' becomes the initial state. The extra parentheses pass Dst by value.
                     If .OutLinks.Count <> 1 Then
                         ' if not oneLink init node
-                        .DrawColor = 32639
-                        .DrawWidth = 4
+                        .DrawColor = ERROR_COLOR
+                        .DrawWidth = ERROR_WIDTH
                         CheckInitNodes = False
                     Else
                         If nd.IsAInitialNodeWithHistory(node) Then
@@ -241,8 +241,8 @@ Friend Class clsState
                         ' si es de salida
                         If nd.IsAnInLabel(label) Then
                             ' si es de salida y también de entrada
-                            .DrawColor = 32639
-                            .DrawWidth = 4
+                            .DrawColor = ERROR_COLOR
+                            .DrawWidth = ERROR_WIDTH
                             CheckLabels = False
                         Else
                             ' Arrays are 1-based: ReDim Preserve grows them by one and index 0
@@ -264,10 +264,10 @@ Friend Class clsState
         For n = 1 To nLabels
             For m = n + 1 To nLabels
                 If arrLabels(n).Text = arrLabels(m).Text Then
-                    arrLabels(n).DrawColor = 32639
-                    arrLabels(n).DrawWidth = 4
-                    arrLabels(m).DrawColor = 32639
-                    arrLabels(m).DrawWidth = 4
+                    arrLabels(n).DrawColor = ERROR_COLOR
+                    arrLabels(n).DrawWidth = ERROR_WIDTH
+                    arrLabels(m).DrawColor = ERROR_COLOR
+                    arrLabels(m).DrawWidth = ERROR_WIDTH
                     CheckLabels = False
                 End If
             Next m
@@ -284,8 +284,8 @@ Friend Class clsState
             ' flagged.
             If m > nOutLabels Then
                 ' si existe un InLabel que no tiene su par de salida
-                arrLabels(n).DrawColor = 32639
-                arrLabels(n).DrawWidth = 4
+                arrLabels(n).DrawColor = ERROR_COLOR
+                arrLabels(n).DrawWidth = ERROR_WIDTH
                 CheckLabels = False
             End If
         Next
@@ -302,8 +302,8 @@ Friend Class clsState
             ' text.
             If m > nLabels Then
                 ' si existe un OutLabel que no tiene su par de entrada
-                arrOutLabels(n).DrawColor = 32639
-                arrOutLabels(n).DrawWidth = 4
+                arrOutLabels(n).DrawColor = ERROR_COLOR
+                arrOutLabels(n).DrawWidth = ERROR_WIDTH
                 CheckLabels = False
             End If
         Next
@@ -395,8 +395,8 @@ Friend Class clsState
                 With andNode(nIndex).node
                     If .Marked Then
                         ' if cyclical loop, clean up in order to return all garbage
-                        .DrawColor = 32639
-                        .DrawWidth = 4
+                        .DrawColor = ERROR_COLOR
+                        .DrawWidth = ERROR_WIDTH
                         .Marked = False
                     End If
                 End With
@@ -454,12 +454,12 @@ Friend Class clsState
             If ProcessStatesInDom = False Then
                 If container Is Nothing Then
                     For Each nNode In sh.dominion
-                        nNode.DrawColor = 32639
-                        nNode.DrawWidth = 4
+                        nNode.DrawColor = ERROR_COLOR
+                        nNode.DrawWidth = ERROR_WIDTH
                     Next
                 Else
-                    container.DrawColor = 32639
-                    container.DrawWidth = 4
+                    container.DrawColor = ERROR_COLOR
+                    container.DrawWidth = ERROR_WIDTH
                 End If
             End If
         Else
