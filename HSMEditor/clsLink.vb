@@ -419,10 +419,10 @@ Friend Class clsLink
         With link
             If autoTransition Then
                 .DrawColor = Convert.ToUInt32(&HFF0000)
-                .DrawStyle = CType(0, AddFlow4Lib.DrawStyleConstants)
+                .DrawStyle = AddFlow4Lib.DrawStyleConstants.afSolid
             Else
                 .DrawColor = Convert.ToUInt32(LINK_NOT_ENTRY_EXIT)
-                .DrawStyle = CType(2, AddFlow4Lib.DrawStyleConstants)
+                .DrawStyle = AddFlow4Lib.DrawStyleConstants.afDot
             End If
         End With
 
@@ -431,12 +431,12 @@ Friend Class clsLink
                 ' Empty text resets the label node to the plain style and a 180 by 140 size.
                 If Len(stringToShow) = 0 Then
                     .Text = Nothing
-                    .DrawStyle = CType(0, AddFlow4Lib.DrawStyleConstants)
+                    .DrawStyle = AddFlow4Lib.DrawStyleConstants.afSolid
                     .Width = MIN_NODE_WIDTH
                     .Height = MIN_NODE_HEIGHT
                 Else
                     .Text = stringToShow
-                    .DrawStyle = CType(5, AddFlow4Lib.DrawStyleConstants)
+                    .DrawStyle = AddFlow4Lib.DrawStyleConstants.afTransparent
                 End If
             End With
         Else
@@ -448,16 +448,16 @@ Friend Class clsLink
         If link Is Nothing Then Exit Sub
 
         With link.ExtraPoints
-            ' Style 0 is always squared; style 1 only with exactly three points; style 14 drops
-            ' point 2 once it has more than six.
+            ' A polyline is always squared; a Bezier link only with exactly three points; a spline
+            ' drops point 2 once it has more than six.
             Select Case link.LinkStyle
-                Case CType(0, AddFlow4Lib.LinkStyleConstants)
+                Case AddFlow4Lib.LinkStyleConstants.afPolyline
                     OrtoExtraPoints(link)
-                Case CType(1, AddFlow4Lib.LinkStyleConstants)
+                Case AddFlow4Lib.LinkStyleConstants.afBezier
                     If .Count = 3 Then
                         OrtoExtraPoints(link)
                     End If
-                Case CType(14, AddFlow4Lib.LinkStyleConstants)
+                Case AddFlow4Lib.LinkStyleConstants.afSpline
                     If .Count > 6 Then .Remove(2)
             End Select
         End With

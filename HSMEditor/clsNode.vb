@@ -367,13 +367,13 @@ Friend Class clsNode
                 InitAProcessState(node)
                 PutData(GiveMeANewProcessIndex(node), tipoParamEstado_Process.STA_INDEX, node) 'STA_INDEX        
                 With node
-                    .Alignment = 3
+                    .Alignment = AddFlow4Lib.AlignmentConstants.afRightJustifyTOP
 
-                    .Shape = 51
+                    .Shape = AddFlow4Lib.ShapeConstants.afAlternateProcess
                     .DrawColor = PROCESS_NODE_DRAW_COLOR      'value of pink
                     .DrawWidth = 0
                     .Transparent = True
-                    .DrawStyle = 2
+                    .DrawStyle = AddFlow4Lib.DrawStyleConstants.afDot
 
                 End With
                 LimitMinNodesize(node)
@@ -390,7 +390,7 @@ Friend Class clsNode
         Else
             With node
                 .UserData = tipoNodo.NOD_INITIAL
-                .Shape = 62 'valor contants de bola
+                .Shape = AddFlow4Lib.ShapeConstants.afConnector 'valor contants de bola
                 .Width = SMALL_NODE_W_H
                 .Height = SMALL_NODE_W_H
                 .DrawColor = INIT_NODE_DRAW_COLOR       'value of red
@@ -407,7 +407,7 @@ Friend Class clsNode
         Else
             With node
                 .UserData = tipoNodo.NOD_INITIAL + tipoNodo.NOD_HISTORY
-                .Shape = 62 'valor contants de bola 
+                .Shape = AddFlow4Lib.ShapeConstants.afConnector 'valor contants de bola 
                 .Font = CObj(VB6.FontChangeName(CObj(.Font), "Arial"))
                 .Font = CObj(VB6.FontChangeSize(CObj(.Font), 7))
                 .Text = "H"
@@ -415,7 +415,7 @@ Friend Class clsNode
                 .Height = SMALL_NODE_W_H
                 .DrawColor = INIT_NODE_DRAW_COLOR       'value of red
                 .DrawWidth = 0
-                .Alignment = 7
+                .Alignment = AddFlow4Lib.AlignmentConstants.afCenterMIDDLE
                 .Transparent = False
                 .Sizeable = False
             End With
@@ -429,11 +429,11 @@ Friend Class clsNode
         Else
             With node
                 .UserData = tipoNodo.NOD_TRANSITION
-                .AutoSize = 3
-                .DrawStyle = 0
+                .AutoSize = AddFlow4Lib.AutoSizeConstants.afAdjustNodeSizetoText
+                .DrawStyle = AddFlow4Lib.DrawStyleConstants.afSolid
                 .DrawColor = TRANSITION_NODE_DRAW_COLOR       'value of gray
                 .ForeColor = TRANSITION_NODE_FORE_COLOR
-                .Shape = 1
+                .Shape = AddFlow4Lib.ShapeConstants.afRectangle
                 .Transparent = False
                 .Selectable = False
                 .Logical = False
@@ -466,11 +466,11 @@ Friend Class clsNode
                     'value of green
                     .FillColor = LABEL_OUT_NODE_FILL_COLOR
                 End If
-                .Shape = 1
+                .Shape = AddFlow4Lib.ShapeConstants.afRectangle
                 .DrawColor = LABEL_NODE_DRAW_COLOR   'valor de gris
                 .Transparent = False
                 .DrawWidth = 0
-                .AutoSize = 3
+                .AutoSize = AddFlow4Lib.AutoSizeConstants.afAdjustNodeSizetoText
 
             End With
             LimitMinNodesize(node)
@@ -484,11 +484,11 @@ Friend Class clsNode
         Else
             With node
                 .UserData = tipoNodo.NOD_TEXT
-                .Shape = 1
+                .Shape = AddFlow4Lib.ShapeConstants.afRectangle
                 .DrawColor = REMARK_NODE_DRAW_COLOR      'value of green 
                 .DrawWidth = 0
                 .Logical = False         ' si se desea que sea logitic o no
-                .EditMode = 1
+                .EditMode = AddFlow4Lib.EditModeConstants.afEditMouseClick
             End With
             LimitMinNodesize(node)
         End If
@@ -500,7 +500,7 @@ Friend Class clsNode
         Else
             With node
                 .UserData = tipoNodo.NOD_AND
-                .Shape = 66  'valor  constants de Estrella
+                .Shape = AddFlow4Lib.ShapeConstants.afSummingJunction  'valor  constants de Estrella
                 .Width = SMALL_NODE_W_H
                 .Height = SMALL_NODE_W_H
                 .DrawColor = AND_NODE_DRAW_COLOR
