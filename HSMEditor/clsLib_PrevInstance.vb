@@ -20,7 +20,7 @@ Friend Class clsLib_PrevInstance
 		Dim hFrm, hButton As Integer
 		Dim sResult As String
 		
-		hFrm = FindWindow("ThunderRT6FormDC", "**Ready To receive**")
+		hFrm = FindWindow("ThunderRT6FormDC", READY_TO_RECEIVE)
 		If hFrm = 0 Then
 			sResult = "ProcessNewInstances: hFrm not found"
 			Logout(sResult)
@@ -33,7 +33,7 @@ Friend Class clsLib_PrevInstance
 			' Polls for the child button with the same caption, yielding to the message loop
 			' between tries and logging every failed attempt.
 			Do Until hButton
-				hButton = FindWindowEx((hFrm), (0), "ThunderRT6CommandButton", "**Ready To receive**")
+				hButton = FindWindowEx((hFrm), (0), "ThunderRT6CommandButton", READY_TO_RECEIVE)
 				If hButton = 0 Then
 					sResult = "ProcessNewInstances: hButton not found"
 					Logout(sResult)

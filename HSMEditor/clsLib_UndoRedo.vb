@@ -117,7 +117,7 @@ Friend Class clsLib_UndoRedo
         Dim file As String
         Dim nAttemps As Integer
 
-        file = UndoPath(FileSinExtension(frm.sFullDocname)) + "." + Format(nUndo, "000000") + ".UND"
+        file = UndoPath(FileSinExtension(frm.sFullDocname)) + "." + Format(nUndo, "000000") + "." + FILE_UNDO_EXT
         af.Nodes.Clear()
         On Error GoTo loadLoadFileError
         af.LoadFile(file)
@@ -166,7 +166,7 @@ loadLoadFileError:
 
         ' After an undo this overwrites the redo snapshot at nUndo, which is why nRedo is reset
         ' below.
-        file = UndoPath(FileSinExtension(frm.sFullDocname)) + "." + Format(nUndo, "000000") + ".UND"
+        file = UndoPath(FileSinExtension(frm.sFullDocname)) + "." + Format(nUndo, "000000") + "." + FILE_UNDO_EXT
         nUndo = nUndo + 1
         RaiseEvent SaveGraphInfo()
 
@@ -248,7 +248,7 @@ guardarError:
         End If
         ' Matches the six digits from Format(nUndo, "000000"). Dir returns bare names, hence the
         ' folder prefix.
-        file = Dir$(FileSinExtension(fileWithPath) + ".??????.UND", vbReadOnly Or vbHidden Or vbSystem)
+        file = Dir$(FileSinExtension(fileWithPath) + ".??????." + FILE_UNDO_EXT, vbReadOnly Or vbHidden Or vbSystem)
         Do While Len(file)
             file = sPath + file
             Try

@@ -570,7 +570,7 @@ Friend Class clsNode
             oGraphNode.Tag = txt
             oGraphNode.UserData = tipoNodo.NOD_DIAGRAM
         End If
-        PutDataGraph("HSM V0.1", tipoParamGraph.GRA_SIGNATURE)
+        PutDataGraph(FORMAT_SIGNATURE, tipoParamGraph.GRA_SIGNATURE)
     End Sub
 
     ''' <summary>

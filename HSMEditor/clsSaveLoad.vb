@@ -125,8 +125,8 @@ Friend Class clsSaveLoad
         Dim sfd As New System.Windows.Forms.SaveFileDialog
 		
         With sfd
-            .Filter = "Hsm Files(*.HSM)|*.hsm"
-            .DefaultExt = "HSM"
+            .Filter = FILE_HSM_FLT
+            .DefaultExt = FILE_HSM_EXT
             .CheckFileExists = False
             .OverwritePrompt = True
             .FileName = sFullFilename
@@ -233,7 +233,7 @@ ErrorSave:
 		' HSM_0000.hsm, HSM_0001.hsm...
 		' numDoc is shared by all documents and starts at 0. For example, 12 gives
 		' "HSM_0012.hsm", and 10000 wraps to "HSM_0000.hsm".
-		sFullFilename = "HSM_" & Right("000" & VB6.Format(numDoc), 4) & "." & LCase("HSM")
+		sFullFilename = DEF_DOC_NAME & Right("000" & VB6.Format(numDoc), 4) & "." & LCase(FILE_HSM_EXT)
 		numDoc = numDoc + 1
 	End Sub
 
@@ -247,7 +247,7 @@ ErrorSave:
 		
         If Len(sFullFilename) = 0 Then
             hideReadOnly = False
-            openedfile = GetFileName("HSM", "Hsm Files(*.HSM)|*.hsm", hideReadOnly)
+            openedfile = GetFileName(FILE_HSM_EXT, FILE_HSM_FLT, hideReadOnly)
             If Len(openedfile) = 0 Then
                 Exit Function
             End If

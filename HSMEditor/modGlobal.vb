@@ -37,7 +37,7 @@ Module modGlobal
     Public Const FILE_HSM_FLT As String = "Hsm Files(*.HSM)|*.hsm"
     Public Const DEF_DOC_NAME As String = "HSM_"
     ''' <summary>
-    ''' Must match the ".UND" literal and the "??????.UND" pattern used for undo snapshots.
+    ''' Extension of the undo snapshots, written and looked for after their six-digit number.
     ''' </summary>
     Public Const FILE_UNDO_EXT As String = "UND"
 

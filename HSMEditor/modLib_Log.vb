@@ -13,7 +13,7 @@ Module modLib_Log
 
 		Dim fileNum As Short
 		fileNum = FreeFile
-		FileOpen(fileNum, "c:\HSM.log", OpenMode.Append)
+		FileOpen(fileNum, FILE_LOG, OpenMode.Append)
 		' Each line carries the instance handle in hex and the current time.
 		PrintLine(fileNum, "[" & Hex(GetHInstance.ToInt32) & "|" & Now & "]:" & texto)
 		FileClose(fileNum)
@@ -24,8 +24,8 @@ Hell:
 	End Sub
 
     Public Sub BorraLogout()
-        If FileExist("c:\HSM.log", FileAttribute.Normal) Then
-            Kill("c:\HSM.log")
+        If FileExist(FILE_LOG, FileAttribute.Normal) Then
+            Kill(FILE_LOG)
         End If
     End Sub
 	
@@ -47,7 +47,7 @@ Hell:
         On Error GoTo Hell
 
 		fileNum = FreeFile
-		FileOpen(fileNum, path & "HSM_ERR.log", OpenMode.Append)
+		FileOpen(fileNum, path & FILE_ERR, OpenMode.Append)
 		PrintLine(fileNum, "[" & Now & "]:" & texto)
 		FileClose(fileNum)
 		
