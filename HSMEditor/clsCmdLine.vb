@@ -40,7 +40,7 @@ Friend Class clsCmdLine
 		Dim arg() As String
 		Dim bHidden, bFindFile As Boolean
 		Dim i As Short
-		Dim sTmp, s As String
+		Dim sArgUpper, s As String
 		
 		' Element 0 holds the program, so a bound of 0 means no arguments were given.
 		arg = VB6.CopyArray(GetCommandLine(""))
@@ -49,11 +49,11 @@ Friend Class clsCmdLine
 			action = tipoCmdLineActionList.CLAL_OPEN_NEW_EMPTY
 		Else
 			For i = 1 To UBound(arg)
-				sTmp = UCase(arg(i))
+				sArgUpper = UCase(arg(i))
 				' Help is shown but parsing goes on with the next argument.
-				If sTmp = "/?" Then
+				If sArgUpper = "/?" Then
 					Call HelpMessage()
-				ElseIf sTmp = "/H" Then 
+				ElseIf sArgUpper = "/H" Then 
                     bHidden = True
                 Else
                     ' An argument that is neither a switch nor a valid file ends the program after
@@ -61,7 +61,7 @@ Friend Class clsCmdLine
                     If mainFrm.IsThisAValidFile(arg(i)) Then
                         fileToOpen = arg(i)
                         bFindFile = True
-                    ElseIf sTmp = "/C" Or sTmp Like "/C[SPA]" Or sTmp = "/LS" Or sTmp = "/HL" Or sTmp = "/W" Or sTmp Like "/[OE]?*" Or sTmp Like "/D[+-]" Or sTmp Like "/AC[+-]" Then
+                    ElseIf sArgUpper = "/C" Or sArgUpper Like "/C[SPA]" Or sArgUpper = "/LS" Or sArgUpper = "/HL" Or sArgUpper = "/W" Or sArgUpper Like "/[OE]?*" Or sArgUpper Like "/D[+-]" Or sArgUpper Like "/AC[+-]" Then
                         ' Another switch of the help text: accepted, and the file still opens.
                     Else
                         Call HelpMessage()

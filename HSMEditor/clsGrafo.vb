@@ -405,11 +405,11 @@ Friend Class clsGrafo
         'no queremos atender a eventos generados a continuación
         af.Repaint = False
 
-        Dim nd As AddFlow4Lib.afNode
+        Dim node As AddFlow4Lib.afNode
 
-        For Each nd In af.Nodes()
-            nd.Selectable() = True
-        Next nd
+        For Each node In af.Nodes()
+            node.Selectable() = True
+        Next node
 
         'ya podemos atender a eventos
         af.Repaint = True
@@ -419,11 +419,11 @@ Friend Class clsGrafo
         'no queremos atender a eventos generados a continuación
         af.Repaint = False
 
-        Dim nd As AddFlow4Lib.afNode
+        Dim node As AddFlow4Lib.afNode
 
-        For Each nd In af.Nodes()
-            nd.Selectable() = False
-        Next nd
+        For Each node In af.Nodes()
+            node.Selectable() = False
+        Next node
 
         'ya podemos atender a eventos
         af.Repaint = True

@@ -139,7 +139,7 @@ Friend Class clsLib_OptCMax
 	End Sub
 	Private Function ReadBoolReg(ByRef sKeyName As String, ByRef sDefault As Boolean) As Boolean
 
-		On Error GoTo WriteBoolReg_err
+		On Error GoTo ReadBoolReg_err
 		Dim sProgram As String
 		sProgram = System.Reflection.Assembly.GetExecutingAssembly().GetName().Name
 
@@ -152,16 +152,16 @@ Friend Class clsLib_OptCMax
 			ReadBoolReg = False
 		End If
 
-WriteBoolReg_End: 
+ReadBoolReg_End: 
 		Exit Function
 
 ' Any registry error is shown, logged and replaced by sDefault, so the constructor carries on.
-WriteBoolReg_err: 
+ReadBoolReg_err: 
 		MsgBox("Error: " & vbCrLf & Err.Description)
 		Logout(" clsOptCMax.WriteBoolReg, sKeyName=" & sKeyName & ": Error #" & Str(Err.Number) & ": " & Err.Description)
 		ReadBoolReg = sDefault
            Err.Clear()
-		Resume WriteBoolReg_End
+		Resume ReadBoolReg_End
 	End Function
 	Private Sub SaveColors()
 
@@ -224,7 +224,7 @@ WriteBoolReg_err:
 
            Dim i As Integer, s As String, a As String
 
-           On Error GoTo SelectionSort_Err
+           On Error GoTo ReadListOf_Err
            Do
                ' i starts at 0 and is incremented first, so the first key read is number 1.
                i += 1
@@ -237,11 +237,11 @@ WriteBoolReg_err:
            ' Mid from position 2 removes the line feed placed before the first item.
            If Len(a) Then ReadListOf = Mid(a, 2)
 
-SelectionSort_End: 
+ReadListOf_End: 
            Exit Function
 
-SelectionSort_Err: 
-           Resume SelectionSort_End
+ReadListOf_Err: 
+           Resume ReadListOf_End
 
        End Function
 	''' <summary>

@@ -786,14 +786,14 @@ Friend Class clsNode
     ''' node is not an out-label or nothing matches.
     ''' </summary>
     Public Function GetLabelConection(ByRef nodeOutLabel As AddFlow4Lib.afNode) As AddFlow4Lib.afNode
-        Dim link As AddFlow4Lib.afNode
+        Dim nodeInLabel As AddFlow4Lib.afNode
 
 
         If nodeOutLabel.UserData And tipoNodo.NOD_OUT_LABEL Then
-            For Each link In af.Nodes
-                If link.UserData And tipoNodo.NOD_IN_LABEL _
-                        AndAlso link.Text = nodeOutLabel.Text Then
-                    GetLabelConection = link
+            For Each nodeInLabel In af.Nodes
+                If nodeInLabel.UserData And tipoNodo.NOD_IN_LABEL _
+                        AndAlso nodeInLabel.Text = nodeOutLabel.Text Then
+                    GetLabelConection = nodeInLabel
                     Exit Function
                 End If
             Next

@@ -96,17 +96,17 @@ Friend Class clsSaveLoad
 	Public Function AskIfChanged() As Boolean
 		
 		Dim ansSave As Short
-		Dim MI6 As String
+		Dim sMsg As String
 
 		' True tells the caller to abort: the user pressed Cancel, or chose Yes and the save
 		' failed. No returns False without saving.
 		AskIfChanged = False
 		If g.HasChanged() Then
 			If Len(fr.Text) <> 0 Then
-				MI6 = "The diagram in [" & fr.Text & "] has changed." & vbCrLf
+				sMsg = "The diagram in [" & fr.Text & "] has changed." & vbCrLf
 			End If
-			MI6 = MI6 & "Do you want to save the changes?"
-			ansSave = MsgBox(MI6, MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Exclamation, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name)
+			sMsg = sMsg & "Do you want to save the changes?"
+			ansSave = MsgBox(sMsg, MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Exclamation, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name)
 			Select Case ansSave
 				Case MsgBoxResult.Yes
 					' Saved as the "sav" button saves, with the tree list generated first.

@@ -6,18 +6,18 @@ Module modLocalStringHandling
     ''' anywhere are dropped; empty input returns Nothing.
     ''' </summary>
     Public Function FiterAndMakeTxtState(ByRef origen As String, ByRef sangrado As Short) As String
-        Dim gnpc As Integer
+        Dim nPos As Integer
         Dim sCaracter As String
         Dim sLinea As String
-        Dim ngov As Integer
+        Dim nLargo As Integer
 
 
-        ngov = Len(origen)
+        nLargo = Len(origen)
         FiterAndMakeTxtState = Nothing
-        If ngov = 0 Then Exit Function
+        If nLargo = 0 Then Exit Function
 
-        For gnpc = 1 To ngov
-            sCaracter = Mid$(origen, gnpc, 1)
+        For nPos = 1 To nLargo
+            sCaracter = Mid$(origen, nPos, 1)
             Select Case sCaracter
                 Case vbCr '/r
                     sLinea = Space(sangrado) + sLinea + vbCrLf
@@ -27,7 +27,7 @@ Module modLocalStringHandling
                 Case Else
                     sLinea = sLinea + sCaracter
             End Select
-        Next gnpc
+        Next nPos
 
         ' Always added, so text ending in CR gives a trailing indented empty line.
         sLinea = Space(sangrado) + sLinea + vbCrLf
