@@ -30,7 +30,6 @@ Friend Class clsAnd
 	End Sub
 	
 	Private Function ProcessTransition(ByRef link As AddFlow4Lib.afLink) As clsTransition
-        Dim sTag As String
 		
 		' Slot 0 is never used; the count doubles as the last index.
 		nTrans = nTrans + 1
@@ -44,8 +43,7 @@ Friend Class clsAnd
 		ElseIf nd.IsAnAnd(link.Dst) Then 
 			trans(nTrans).SetTransitionData(CInt(Val(lk.GetData((clsLink.tipoLink.LNK_PRIORITY), link))), lk.GetData((clsLink.tipoLink.LNK_CONDITIONS), link), lk.GetData((clsLink.tipoLink.LNK_ACTIONS_MEALLY), link), link.Dst.Tag, Nothing, True)
 		Else
-			sTag = "clsAnd.ProcessTransition: Can't Process(.Dst)"
-			Logout(sTag)
+			Logout("clsAnd.ProcessTransition: Can't Process(.Dst)")
 		End If
 		
 		ProcessTransition = trans(nTrans)

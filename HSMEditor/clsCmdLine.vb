@@ -40,7 +40,7 @@ Friend Class clsCmdLine
 		Dim arg() As String
 		Dim bHidden, bFindFile As Boolean
 		Dim i As Short
-		Dim sArgUpper, s As String
+		Dim sArgUpper As String
 		
 		' Element 0 holds the program, so a bound of 0 means no arguments were given.
 		arg = VB6.CopyArray(GetCommandLine(""))
@@ -65,8 +65,7 @@ Friend Class clsCmdLine
                         ' Another switch of the help text: accepted, and the file still opens.
                     Else
                         Call HelpMessage()
-                        s = "ProcessCmdLine: Invalid command line"
-                        Logout(s)
+                        Logout("ProcessCmdLine: Invalid command line")
                         End
                     End If
 				End If
@@ -84,8 +83,7 @@ Friend Class clsCmdLine
 				End If
 			Else
 				Call HelpMessage()
-                s = "ProcessCmdLine: No file to open"
-                Logout(s)
+                Logout("ProcessCmdLine: No file to open")
                 End
 			End If
 		End If

@@ -18,12 +18,10 @@ Friend Class clsLib_PrevInstance
 	Public Sub ProcessNewInstances(ByRef stringToSend As String)
 		
 		Dim hFrm, hButton As Integer
-		Dim sResult As String
 		
 		hFrm = FindWindow("ThunderRT6FormDC", READY_TO_RECEIVE)
 		If hFrm = 0 Then
-			sResult = "ProcessNewInstances: hFrm not found"
-			Logout(sResult)
+			Logout("ProcessNewInstances: hFrm not found")
 		Else
 			
 			' A minimised window is restored first so it can be brought to the front.
@@ -35,8 +33,7 @@ Friend Class clsLib_PrevInstance
 			Do Until hButton
 				hButton = FindWindowEx((hFrm), (0), "ThunderRT6CommandButton", READY_TO_RECEIVE)
 				If hButton = 0 Then
-					sResult = "ProcessNewInstances: hButton not found"
-					Logout(sResult)
+					Logout("ProcessNewInstances: hButton not found")
 					System.Windows.Forms.Application.DoEvents()
 				End If
 			Loop 

@@ -139,7 +139,7 @@ loadLoadFileError:
             ' Retried up to 49 times, letting pending messages run between tries. Any other error,
             ' or running out of tries, turns undo off.
             Case -2147220955, 438
-                nAttemps += +1
+                nAttemps += 1
                 If nAttemps < 50 Then
                     Logout("  reintento" + Str(nAttemps))
                     System.Windows.Forms.Application.DoEvents()

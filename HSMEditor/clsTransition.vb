@@ -47,7 +47,7 @@ Friend Class clsTransition
     Public Function GenTransList(Optional ByRef bOriginIsState As Boolean = True) As String
         ' Each field is written as a tag followed by its value passed through LeadingSpcCrLf. The
         ' priority is formatted as a plain number, so 2 becomes "2".
-        GenTransList = "[Priority]" & modLib_StringHandling.LeadingSpcCrLf(CStr(VB6.Format(lPriority, "")), 1)
+        GenTransList = "[Priority]" & modLib_StringHandling.LeadingSpcCrLf(VB6.Format(lPriority, ""), 1)
         ' An AND key is kept only while no state destination was set after it, and is then written
         ' as the destination.
         If Len(sAndKeyName) <> 0 Then

@@ -296,8 +296,6 @@ Module modLib_StringHandling
 		Dim sReturn(0) As String
 		Dim bInsideBlank As Boolean
 		Dim bInsideQuotes As Boolean
-		Dim tmp As String
-		Dim retStrings() As String
 		Dim i As Short
 		' Short counters make a command line longer than 32767 characters overflow in CShort.
 		Dim j As Short
@@ -312,13 +310,10 @@ Module modLib_StringHandling
 			cmdLine = Command()
 		End If
 
-		'quotationmarks are handled token by token below
-		tmp = cmdLine
-
 		'create the array with all tokens
-		j = CShort(Len(tmp))
+		j = CShort(Len(cmdLine))
 		For i = 1 To j
-			c = Mid(tmp, i, 1)
+			c = Mid(cmdLine, i, 1)
 
 			Select Case (c)
 
@@ -343,8 +338,7 @@ Module modLib_StringHandling
 			End Select
 		Next i
 
-		retStrings = Microsoft.VisualBasic.Compatibility.VB6.Support.CopyArray(sReturn)
-		GetCommandLine = retStrings
+		GetCommandLine = Microsoft.VisualBasic.Compatibility.VB6.Support.CopyArray(sReturn)
 	End Function
 	
 	'-----------------------------------------------------------------------------------------------------
