@@ -178,23 +178,23 @@ Friend Class frmPropGraph
 	
 	' carga los datos del estado a editar en la ventana
 	Private Sub LoadBoxes(ByRef bReadOnly As Boolean)
-		txtNombreGraph.BackColor = System.Drawing.ColorTranslator.FromOle(&HF0FFFF)
+		txtNombreGraph.BackColor = System.Drawing.ColorTranslator.FromOle(TEXT_LOCKED)
 		If bReadOnly = True Then
 			cmdValidar.Enabled = False
 			txtParametrosGraph.ReadOnly = True
-			txtParametrosGraph.BackColor = System.Drawing.ColorTranslator.FromOle(&HF0FFFF)
+			txtParametrosGraph.BackColor = System.Drawing.ColorTranslator.FromOle(TEXT_LOCKED)
 			txtHeader.ReadOnly = True
-			txtHeader.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(&HF0FFFF))
+			txtHeader.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(TEXT_LOCKED))
 			txtInicializacion.ReadOnly = True
-            txtInicializacion.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(&HF0FFFF))
+            txtInicializacion.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(TEXT_LOCKED))
 			txtBeforeAction.ReadOnly = True
-            txtBeforeAction.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(&HF0FFFF))
+            txtBeforeAction.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(TEXT_LOCKED))
 			txtDefault.ReadOnly = True
-            txtDefault.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(&HF0FFFF))
+            txtDefault.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(TEXT_LOCKED))
 			txtAfterAction.ReadOnly = True
-            txtAfterAction.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(&HF0FFFF))
+            txtAfterAction.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(TEXT_LOCKED))
 			txtFinalAction.ReadOnly = True
-            txtFinalAction.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(&HF0FFFF))
+            txtFinalAction.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(TEXT_LOCKED))
 			chkGenFuncInit.Enabled = False
 			chkGenFuncEnd.Enabled = False
 			chkGenDebugInfo.Enabled = False
@@ -202,19 +202,19 @@ Friend Class frmPropGraph
 		Else
 			cmdValidar.Enabled = True
 			txtParametrosGraph.ReadOnly = False
-			txtParametrosGraph.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)
+			txtParametrosGraph.BackColor = System.Drawing.ColorTranslator.FromOle(TEXT_UNLOCKED)
 			txtHeader.ReadOnly = False
-			txtHeader.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(&HFFFFFF))
+			txtHeader.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(TEXT_UNLOCKED))
 			txtInicializacion.ReadOnly = False
-            txtInicializacion.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(&HFFFFFF))
+            txtInicializacion.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(TEXT_UNLOCKED))
 			txtBeforeAction.ReadOnly = False
-            txtBeforeAction.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(&HFFFFFF))
+            txtBeforeAction.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(TEXT_UNLOCKED))
 			txtDefault.ReadOnly = False
-            txtDefault.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(&HFFFFFF))
+            txtDefault.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(TEXT_UNLOCKED))
 			txtAfterAction.ReadOnly = False
-            txtAfterAction.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(&HFFFFFF))
+            txtAfterAction.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(TEXT_UNLOCKED))
 			txtFinalAction.ReadOnly = False
-            txtFinalAction.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(&HFFFFFF))
+            txtFinalAction.SetColor(CodeMax.cmColorItem.cmClrWindow, System.Convert.ToUInt32(TEXT_UNLOCKED))
 			chkGenFuncInit.Enabled = True
 			chkGenFuncEnd.Enabled = True
 			chkGenDebugInfo.Enabled = True

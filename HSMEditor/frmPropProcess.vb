@@ -72,11 +72,11 @@ Friend Class frmPropProcess
 		If bReadOnly Then
 			cmdValidar.Enabled = False
 			txtIndice.ReadOnly = True
-			txtIndice.BackColor = System.Drawing.ColorTranslator.FromOle(&HF0FFFF)
+			txtIndice.BackColor = System.Drawing.ColorTranslator.FromOle(TEXT_LOCKED)
 		Else
 			cmdValidar.Enabled = True
 			txtIndice.ReadOnly = False
-			txtIndice.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)
+			txtIndice.BackColor = System.Drawing.ColorTranslator.FromOle(TEXT_UNLOCKED)
 		End If
 		txtIndice.Text = nd.GetData(clsNode.tipoParamEstado_Process.STA_INDEX, node)
         ' Must follow the text load, so that HasChanged compares against the loaded index.

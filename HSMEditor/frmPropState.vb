@@ -208,22 +208,22 @@ Partial Friend Class frmPropState
             cmdValidar.Enabled = False
 
             txtIndice.ReadOnly = True
-            txtIndice.BackColor = System.Drawing.ColorTranslator.FromOle(&HF0FFFF)
+            txtIndice.BackColor = System.Drawing.ColorTranslator.FromOle(TEXT_LOCKED)
 
             txtNombre.ReadOnly = True
-            txtNombre.BackColor = System.Drawing.ColorTranslator.FromOle(&HF0FFFF)
+            txtNombre.BackColor = System.Drawing.ColorTranslator.FromOle(TEXT_LOCKED)
 
             txtAccionInput.ReadOnly = True
-            txtAccionInput.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HF0FFFF))
+            txtAccionInput.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(TEXT_LOCKED))
 
             txtAccionMoore.ReadOnly = True
-            txtAccionMoore.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HF0FFFF))
+            txtAccionMoore.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(TEXT_LOCKED))
 
             txtAccionOutput.ReadOnly = True
-            txtAccionOutput.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HF0FFFF))
+            txtAccionOutput.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(TEXT_LOCKED))
 
             txtAccionElse.ReadOnly = True
-            txtAccionElse.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HF0FFFF))
+            txtAccionElse.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(TEXT_LOCKED))
 
             chkGenFunctionIsIn.Enabled = False
             chkGenFunctionGoto.Enabled = False
@@ -231,21 +231,21 @@ Partial Friend Class frmPropState
             cmdValidar.Enabled = True
 
             txtIndice.ReadOnly = False
-            txtIndice.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)
+            txtIndice.BackColor = System.Drawing.ColorTranslator.FromOle(TEXT_UNLOCKED)
             txtNombre.ReadOnly = False
-            txtNombre.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)
+            txtNombre.BackColor = System.Drawing.ColorTranslator.FromOle(TEXT_UNLOCKED)
 
             txtAccionMoore.ReadOnly = False
-            txtAccionMoore.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HFFFFFF))
+            txtAccionMoore.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(TEXT_UNLOCKED))
 
             txtAccionInput.ReadOnly = False
-            txtAccionInput.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HFFFFFF))
+            txtAccionInput.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(TEXT_UNLOCKED))
 
             txtAccionElse.ReadOnly = False
-            txtAccionElse.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HFFFFFF))
+            txtAccionElse.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(TEXT_UNLOCKED))
 
             txtAccionOutput.ReadOnly = False
-            txtAccionOutput.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HFFFFFF))
+            txtAccionOutput.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(TEXT_UNLOCKED))
 
             chkGenFunctionIsIn.Enabled = True
             chkGenFunctionGoto.Enabled = True

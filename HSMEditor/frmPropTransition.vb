@@ -172,29 +172,29 @@ Friend Class frmPropTransition
 		If bReadOnly Then
 			cmdValidar.Enabled = False
 			txtPrioridad.ReadOnly = True
-			txtPrioridad.BackColor = System.Drawing.ColorTranslator.FromOle(&HF0FFFF)
+			txtPrioridad.BackColor = System.Drawing.ColorTranslator.FromOle(TEXT_LOCKED)
 			txtCondicion.ReadOnly = True
-			txtCondicion.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HF0FFFF))
+			txtCondicion.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(TEXT_LOCKED))
 			chkSelfTransition.Enabled = False
 			txtAccion.ReadOnly = True
-			txtAccion.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HF0FFFF))
+			txtAccion.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(TEXT_LOCKED))
 		Else
 			cmdValidar.Enabled = True
 			If bHaveCondition Then
 				txtPrioridad.ReadOnly = False
-				txtPrioridad.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)
+				txtPrioridad.BackColor = System.Drawing.ColorTranslator.FromOle(TEXT_UNLOCKED)
 				txtCondicion.ReadOnly = False
-				txtCondicion.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HFFFFFF))
+				txtCondicion.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(TEXT_UNLOCKED))
 				chkSelfTransition.Enabled = True
 			Else
 				txtPrioridad.ReadOnly = True
-				txtPrioridad.BackColor = System.Drawing.ColorTranslator.FromOle(&HF0FFFF)
+				txtPrioridad.BackColor = System.Drawing.ColorTranslator.FromOle(TEXT_LOCKED)
 				txtCondicion.ReadOnly = True
-				txtCondicion.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HF0FFFF))
+				txtCondicion.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(TEXT_LOCKED))
 				chkSelfTransition.Enabled = False
 			End If
 			txtAccion.ReadOnly = False
-			txtAccion.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(&HFFFFFF))
+			txtAccion.SetColor(CodeMax.cmColorItem.cmClrWindow, Convert.ToUInt32(TEXT_UNLOCKED))
 		End If
 		
 			
