@@ -14,15 +14,15 @@ Friend Class frmLib_LinkInstance
 			Pile((cmdPrevInstance.Text))
 			
 		End If
-		cmdPrevInstance.Text = "**Ready To receive**"
+		cmdPrevInstance.Text = READY_TO_RECEIVE
 	End Sub
 	Private Sub frmLib_LinkInstance_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		disableOpenFile = 0
-		Me.Text = "**Ready To receive**"
-		cmdPrevInstance.Text = "**Ready To receive**"
+		Me.Text = READY_TO_RECEIVE
+		cmdPrevInstance.Text = READY_TO_RECEIVE
 		Me.Visible = False
 		
-		Me.Tag = "**Ready To receive**"
+		Me.Tag = READY_TO_RECEIVE
 	End Sub
 	Private Sub OpenThisFile(ByRef sFile As String)
 		
@@ -31,8 +31,8 @@ Friend Class frmLib_LinkInstance
 		ShowWindow(mainFrm.Handle.ToInt32, SW_SHOWNORMAL)
 		' Making the main window topmost and then not topmost raises it without leaving it pinned
 		' above other windows.
-		SetWindowPos(mainFrm.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, 67)
-		SetWindowPos(mainFrm.Handle.ToInt32, HWND_NOTOPMOST, 0, 0, 0, 0, 67)
+		SetWindowPos(mainFrm.Handle.ToInt32, HWND_TOPMOST, 0, 0, 0, 0, SWP_SHOWWIN_NOMOV_NOSIZ)
+		SetWindowPos(mainFrm.Handle.ToInt32, HWND_NOTOPMOST, 0, 0, 0, 0, SWP_SHOWWIN_NOMOV_NOSIZ)
 		
 		
 		

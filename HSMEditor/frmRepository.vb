@@ -222,7 +222,7 @@ Friend Class frmRepository
 		Next 
 		' After the loop c = indNombres + 1; the 1-based list stops growing at 1024 names, and
 		' slot 0 stays unused.
-		If c > 1024 Then Exit Sub
+		If c > REPOSITORY_MAX_ITEMS Then Exit Sub
 		indNombres = c
 		ReDim Preserve nombres(indNombres)
 		nombres(indNombres) = newName
