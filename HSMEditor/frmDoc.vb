@@ -177,7 +177,7 @@ nextErr:
 
     Private Sub AddFlow1_KeyDownEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxAddFlow4Lib._DAddFlowEvents_KeyDownEvent) Handles AddFlow1.KeyDownEvent
  
-        If eventArgs.keyCode = 46 Then ' Delete pressed
+        If eventArgs.keyCode = System.Windows.Forms.Keys.Delete Then
             g.DeleteSelection()
         End If
     End Sub

@@ -239,7 +239,7 @@ Friend Class frmPropTransition
 	
 	Private Sub txtPrioridad_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtPrioridad.KeyPress
 		Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-		If KeyAscii = 13 Then 'Return
+		If KeyAscii = System.Windows.Forms.Keys.Enter Then
 			
 			txtCondicion.Focus()
 			
@@ -333,11 +333,11 @@ Friend Class frmPropTransition
 		
 	End Sub
 	Private Function txtCondicion_KeyDown(ByVal Control As CodeMax.ICodeMax, ByVal KeyCode As Integer, ByVal Shift As Integer) As Boolean
-		' 113 is the F2 virtual key. The return value is never set, so it is always False.
-		If KeyCode = 113 Then rep.Edita(txtCondicion, Nothing, 2)
+		' The return value is never set, so it is always False.
+		If KeyCode = System.Windows.Forms.Keys.F2 Then rep.Edita(txtCondicion, Nothing, 2)
 	End Function
 	
 	Private Function txtAccion_KeyDown(ByVal Control As CodeMax.ICodeMax, ByVal KeyCode As Integer, ByVal Shift As Integer) As Boolean
-		If KeyCode = 113 Then rep.Edita(txtAccion, Nothing, 2)
+		If KeyCode = System.Windows.Forms.Keys.F2 Then rep.Edita(txtAccion, Nothing, 2)
 	End Function
 End Class
