@@ -112,10 +112,8 @@ nextErr:
 	
 	
 	Private Sub frmDoc_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-		' A nonzero result from AskIfChanged becomes True and keeps the window open.
-		Dim cancel As Short = eventArgs.cancel
-		cancel = g.AskIfChanged()
-        eventArgs.cancel = cancel
+		' A True result from AskIfChanged keeps the window open.
+        eventArgs.cancel = g.AskIfChanged()
 	End Sub
 	
 	

@@ -171,9 +171,7 @@ Friend Class frmPropGraph
 	
 	' devuelve cierto si ha habido cambios con respecto a cuando se visualizo el formulario
 	Private Function HasChanged() As Boolean
-		Dim changes As Boolean
-		changes = (old.parametrosGraph <> txtParametrosGraph.Text) Or (old.moduleHeader <> txtHeader.Text) Or (old.initialization <> txtInicializacion.Text) Or (old.beforeAction <> txtBeforeAction.Text) Or (old.default_Renamed <> txtDefault.Text) Or (old.afterAction <> txtAfterAction.Text) Or (old.finalAction <> txtFinalAction.Text) Or (old.functionInit <> (chkGenFuncInit.CheckState = System.Windows.Forms.CheckState.Checked)) Or (old.functionEnd <> (chkGenFuncEnd.CheckState = System.Windows.Forms.CheckState.Checked)) Or (old.debugInfo <> (chkGenDebugInfo.CheckState = System.Windows.Forms.CheckState.Checked)) Or (old.ansiComment <> (chkAnsiComment.CheckState = System.Windows.Forms.CheckState.Checked))
-		HasChanged = changes
+		HasChanged = (old.parametrosGraph <> txtParametrosGraph.Text) Or (old.moduleHeader <> txtHeader.Text) Or (old.initialization <> txtInicializacion.Text) Or (old.beforeAction <> txtBeforeAction.Text) Or (old.default_Renamed <> txtDefault.Text) Or (old.afterAction <> txtAfterAction.Text) Or (old.finalAction <> txtFinalAction.Text) Or (old.functionInit <> (chkGenFuncInit.CheckState = System.Windows.Forms.CheckState.Checked)) Or (old.functionEnd <> (chkGenFuncEnd.CheckState = System.Windows.Forms.CheckState.Checked)) Or (old.debugInfo <> (chkGenDebugInfo.CheckState = System.Windows.Forms.CheckState.Checked)) Or (old.ansiComment <> (chkAnsiComment.CheckState = System.Windows.Forms.CheckState.Checked))
 	End Function
 	
 	' carga los datos del estado a editar en la ventana
@@ -344,31 +342,31 @@ Friend Class frmPropGraph
 	
 	Private Function txtInicializacion_KeyDown(ByVal Control As CodeMax.ICodeMax, ByVal KeyCode As Integer, ByVal Shift As Integer) As Boolean
 		If KeyCode = System.Windows.Forms.Keys.F2 Then
-			rep.Edita(txtInicializacion, CType(Nothing, System.Windows.Forms.TextBox), 2)
+			rep.Edita(txtInicializacion, Nothing, 2)
 		End If
 	End Function
 	
 	Private Function txtBeforeAction_KeyDown(ByVal Control As CodeMax.ICodeMax, ByVal KeyCode As Integer, ByVal Shift As Integer) As Boolean
 		If KeyCode = System.Windows.Forms.Keys.F2 Then
-			rep.Edita(txtBeforeAction, CType(Nothing, System.Windows.Forms.TextBox), 2)
+			rep.Edita(txtBeforeAction, Nothing, 2)
 		End If
 	End Function
 	
 	Private Function txtDefault_KeyDown(ByVal Control As CodeMax.ICodeMax, ByVal KeyCode As Integer, ByVal Shift As Integer) As Boolean
 		If KeyCode = System.Windows.Forms.Keys.F2 Then
-			rep.Edita(txtDefault, CType(Nothing, System.Windows.Forms.TextBox), 2)
+			rep.Edita(txtDefault, Nothing, 2)
 		End If
 	End Function
 	
 	Private Function txtAfterAction_KeyDown(ByVal Control As CodeMax.ICodeMax, ByVal KeyCode As Integer, ByVal Shift As Integer) As Boolean
 		If KeyCode = System.Windows.Forms.Keys.F2 Then
-			rep.Edita(txtAfterAction, CType(Nothing, System.Windows.Forms.TextBox), 2)
+			rep.Edita(txtAfterAction, Nothing, 2)
 		End If
 	End Function
 	
 	Private Function txtFinalAction_KeyDown(ByVal Control As CodeMax.ICodeMax, ByVal KeyCode As Integer, ByVal Shift As Integer) As Boolean
 		If KeyCode = System.Windows.Forms.Keys.F2 Then
-			rep.Edita(txtFinalAction, CType(Nothing, System.Windows.Forms.TextBox), 2)
+			rep.Edita(txtFinalAction, Nothing, 2)
 		End If
 	End Function
 End Class

@@ -110,8 +110,6 @@ Partial Friend Class frmPropState
                                         ByRef readOnly_Renamed As Boolean)
         Dim DEF_HEIGHT As Single
         Dim DEF_WIDTH As Single
-        Dim lastHeight As Single
-        Dim lastWidth As Single
 
         node = oNode
         nd = oNd

@@ -147,7 +147,7 @@ Friend Class frmRepository
                     End If
                 Next
             ElseIf Me.nd.CanHaveStartingTransitions(nd) Then 
-                For Each fl In CType(nd.OutLinks, AddFlow4Lib.ILinks)
+                For Each fl In nd.OutLinks
                     If Me.lk.IsATransition(fl) Then
                         tx = tx & Me.lk.GetData(clsLink.tipoLink.LNK_CONDITIONS, fl) & vbCrLf & Me.lk.GetData(clsLink.tipoLink.LNK_ACTIONS_MEALLY, fl) & vbCrLf
                     End If
