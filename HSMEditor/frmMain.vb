@@ -10,7 +10,7 @@ Friend Class frmMain
     Private Shared m_InitializingDefInstance As Boolean
     Private Shared instanceCtrl As New clsInstanceControl
     Public Mainfrm As Form
-    Private h As typeButtonsConf
+    Private shownConf As typeButtonsConf
 
     Public Sub New()
         MyBase.New()
@@ -234,21 +234,21 @@ Friend Class frmMain
         End With
     End Sub
     ''' <summary>
-    ''' Compares every field against the cached h and stores btnConf only when something differs, so
-    ''' an unchanged configuration returns False on the next call.
+    ''' Compares every field against the cached shownConf and stores btnConf only when something
+    ''' differs, so an unchanged configuration returns False on the next call.
     ''' </summary>
     Private Function ButtonsConfChanged(ByRef btnConf As typeButtonsConf) As Boolean
 
-        ButtonsConfChanged = (h.ena_cop <> btnConf.ena_cop) Or (h.ena_cut <> btnConf.ena_cut) Or _
-                             (h.ena_edit <> btnConf.ena_edit) Or (h.ena_fin <> btnConf.ena_fin) Or _
-                             (h.ena_pas <> btnConf.ena_pas) Or (h.ena_pre <> btnConf.ena_pre) Or _
-                             (h.ena_pri <> btnConf.ena_pri) Or (h.ena_rdo <> btnConf.ena_rdo) Or _
-                             (h.ena_sav <> btnConf.ena_sav) Or (h.ena_und <> btnConf.ena_und) Or _
-                             (h.nextLine <> btnConf.nextLine) Or (h.nextNode <> btnConf.nextNode) Or _
-                             (h.sel_val <> btnConf.sel_val)
+        ButtonsConfChanged = (shownConf.ena_cop <> btnConf.ena_cop) Or (shownConf.ena_cut <> btnConf.ena_cut) Or _
+                             (shownConf.ena_edit <> btnConf.ena_edit) Or (shownConf.ena_fin <> btnConf.ena_fin) Or _
+                             (shownConf.ena_pas <> btnConf.ena_pas) Or (shownConf.ena_pre <> btnConf.ena_pre) Or _
+                             (shownConf.ena_pri <> btnConf.ena_pri) Or (shownConf.ena_rdo <> btnConf.ena_rdo) Or _
+                             (shownConf.ena_sav <> btnConf.ena_sav) Or (shownConf.ena_und <> btnConf.ena_und) Or _
+                             (shownConf.nextLine <> btnConf.nextLine) Or (shownConf.nextNode <> btnConf.nextNode) Or _
+                             (shownConf.sel_val <> btnConf.sel_val)
 
         If ButtonsConfChanged Then
-            h = btnConf
+            shownConf = btnConf
         End If
 
     End Function
@@ -296,7 +296,7 @@ Friend Class frmMain
         For i = 0 To UBound(keys)
             Toolbar1.Buttons.Item(keys(i)).Enabled = False
         Next
-        h = New typeButtonsConf
+        shownConf = New typeButtonsConf
     End Sub
     Public Sub SetStatusBar(ByRef sState As String, ByRef sDbg As String)
         With StatusBar1
