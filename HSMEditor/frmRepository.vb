@@ -27,7 +27,7 @@ Friend Class frmRepository
 	End Property
 #End Region
 	'// Indica qué operación fué seleccionada
-	Private Enum enumTipoNodo
+	Private Enum enumOperacion
 		''' <summary>
 		''' Being the first member (value 0), SALIR is what action holds before any button sets it.
 		''' </summary>
@@ -39,7 +39,7 @@ Friend Class frmRepository
 	Private nombres() As String
 	Private indNombres As Integer
 	Private nombre As String
-	Private action As enumTipoNodo
+	Private action As enumOperacion
 	
 	''' <summary>
 	''' Supplied by Initialize; Edita reads the diagram through af, so Initialize must run first.
@@ -91,19 +91,19 @@ Friend Class frmRepository
 				End With
                 linkInst.Stopped()
                 ' The form is reused for the next F2, so a closing without a button exits.
-                action = enumTipoNodo.SALIR
+                action = enumOperacion.SALIR
                 ShowDialog()
                 linkInst.Running()
                 Select Case action
-                    Case enumTipoNodo.INSERTAR
+                    Case enumOperacion.INSERTAR
                         ' Insert also puts the name on the clipboard, just like Copy.
                         If TypeOf obj Is System.Windows.Forms.TextBox Then obj.SelectedText = nombre Else obj.SelText = nombre
                         oDataObj.SetData(DataFormats.Text, nombre)
                         Clipboard.SetDataObject(oDataObj)
-                    Case enumTipoNodo.COPIAR
+                    Case enumOperacion.COPIAR
                         oDataObj.SetData(DataFormats.Text, nombre)
                         Clipboard.SetDataObject(oDataObj)
-                    Case enumTipoNodo.SALIR
+                    Case enumOperacion.SALIR
                     Case Else
                 End Select
             End If
@@ -116,18 +116,18 @@ Friend Class frmRepository
 	
 	Private Sub cmdInsert_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdInsert.Click
 		nombre = cmbReposi.text
-		action = enumTipoNodo.INSERTAR
+		action = enumOperacion.INSERTAR
 		Me.Close()
 	End Sub
 	
 	Private Sub cmdCopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCopy.Click
 		nombre = cmbReposi.text
-		action = enumTipoNodo.COPIAR
+		action = enumOperacion.COPIAR
 		Me.Close()
 	End Sub
 	
 	Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
-		action = enumTipoNodo.SALIR
+		action = enumOperacion.SALIR
 		Me.Close()
 	End Sub
 	
