@@ -108,8 +108,8 @@ Partial Friend Class frmPropState
                                     ByRef oNd As clsNode, _
                                     ByRef oRep As frmRepository, _
                                         ByRef readOnly_Renamed As Boolean)
-        Dim DEF_HEIGHT As Single
-        Dim DEF_WIDTH As Single
+        Dim wndHeight As Single
+        Dim wndWidth As Single
 
         node = oNode
         nd = oNd
@@ -117,17 +117,17 @@ Partial Friend Class frmPropState
 
         ' The size is stored under the assembly name, section "PropNode". A stored size of 0 by 0
         ' means the window was last closed maximized or minimized.
-        DEF_HEIGHT = CSng(GetSetting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, "PropNode", "WndHeight", CStr(DEF_WND_HEIGHT)))
-        DEF_WIDTH = CSng(GetSetting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, "PropNode", "WndWidth", CStr(DEF_WND_WIDTH)))
+        wndHeight = CSng(GetSetting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, "PropNode", "WndHeight", CStr(DEF_WND_HEIGHT)))
+        wndWidth = CSng(GetSetting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, "PropNode", "WndWidth", CStr(DEF_WND_WIDTH)))
 
         ' Only both being zero maximizes. A single zero falls through and is raised to the minimum
         ' by Resize.
-        If DEF_WIDTH = 0 And DEF_HEIGHT = 0 Then
+        If wndWidth = 0 And wndHeight = 0 Then
             WindowState = FormWindowState.Maximized
         Else
             ' Setting Height and Width raises Resize, which clamps both to the default size.
-            Me.Height = VB6.TwipsToPixelsY(DEF_HEIGHT)
-            Me.Width = VB6.TwipsToPixelsX(DEF_WIDTH)
+            Me.Height = VB6.TwipsToPixelsY(wndHeight)
+            Me.Width = VB6.TwipsToPixelsX(wndWidth)
         End If
 
         ' Posicionar el formulario haciendo que aparezca en el centro de la pantalla

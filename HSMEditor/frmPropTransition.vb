@@ -75,24 +75,24 @@ Friend Class frmPropTransition
 	
 	Public Sub Initialize(ByRef oLink As AddFlow4Lib.afLink, ByRef oLk As clsLink, ByRef oRep As frmRepository, ByRef haveCondition As Boolean, ByRef readOnly_Renamed As Boolean)
 		
-		Dim DefaultWindowHeight As Single
-		Dim DefaultWindowWidth As Single
+		Dim wndHeight As Single
+		Dim wndWidth As Single
 		
 		
 		link = oLink
 		lk = oLk
 		rep = oRep
 		
-		DefaultWindowHeight = CSng(GetSetting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, "PropTrans", "WndHeight", CStr(DEF_WND_HEIGHT)))
-		DefaultWindowWidth = CSng(GetSetting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, "PropTrans", "WndWidth", CStr(DEF_WND_WIDTH)))
+		wndHeight = CSng(GetSetting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, "PropTrans", "WndHeight", CStr(DEF_WND_HEIGHT)))
+		wndWidth = CSng(GetSetting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, "PropTrans", "WndWidth", CStr(DEF_WND_WIDTH)))
 		
 		' Closed saves zero for both sizes when the window was not in Normal state, so zero and
 		' zero means it was last maximized or minimized, and it reopens maximized.
-		If DefaultWindowWidth = 0 And DefaultWindowHeight = 0 Then
+		If wndWidth = 0 And wndHeight = 0 Then
 			WindowState = System.Windows.Forms.FormWindowState.Maximized
 		Else
-			Me.Height = Compatibility.VB6.TwipsToPixelsY(DefaultWindowHeight)
-			Me.Width = Compatibility.VB6.TwipsToPixelsX(DefaultWindowWidth)
+			Me.Height = Compatibility.VB6.TwipsToPixelsY(wndHeight)
+			Me.Width = Compatibility.VB6.TwipsToPixelsX(wndWidth)
 		End If
 		
 		Me.Top = Compatibility.VB6.TwipsToPixelsY((Compatibility.VB6.PixelsToTwipsY(Screen.PrimaryScreen.Bounds.Height) - Compatibility.VB6.PixelsToTwipsY(Me.Height)) / 2)
@@ -219,19 +219,19 @@ Friend Class frmPropTransition
 	
 	Private Sub frmPropTransition_Closed(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Closed
 		
-		Dim newHeigth As Single
+		Dim newHeight As Single
 		Dim newWidth As Single
 		
 		' Only a Normal window size is stored. Minimized or maximized stores 0, 0.
 		If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
-			newHeigth = Compatibility.VB6.PixelsToTwipsY(Me.Height)
+			newHeight = Compatibility.VB6.PixelsToTwipsY(Me.Height)
 			newWidth = Compatibility.VB6.PixelsToTwipsX(Me.Width)
 		Else
-			newHeigth = 0
+			newHeight = 0
 			newWidth = 0
 		End If
 		
-		SaveSetting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, "PropTrans", "WndHeight", CStr(newHeigth))
+		SaveSetting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, "PropTrans", "WndHeight", CStr(newHeight))
 		SaveSetting(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name, "PropTrans", "WndWidth", CStr(newWidth))
 		
 	End Sub
