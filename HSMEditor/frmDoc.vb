@@ -449,7 +449,7 @@ nextErr:
 		
 		With AddFlow1
 			.SelectAction = AddFlow4Lib.SelectActionConstants.afSelectItems
-			.MousePointer = 0
+			.MousePointer = AddFlow4Lib.MousePointerConstants.afDefault
             Select Case value
                 Case 0 ' 150%
                     selVal = 150

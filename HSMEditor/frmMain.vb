@@ -195,7 +195,7 @@ Friend Class frmMain
         ' Right(file, 4) keeps the last four characters; for "x.hsm" that is ".hsm", which UCase
         ' makes ".HSM". "And" does not short-circuit, so FileExist runs even when the extension
         ' does not match.
-        IsThisAValidFile = UCase(Microsoft.VisualBasic.Right(file, Len("HSM") + 1)) = ".HSM" And FileExist(file, FileAttribute.Normal)
+        IsThisAValidFile = UCase(Microsoft.VisualBasic.Right(file, Len(FILE_HSM_EXT) + 1)) = "." & FILE_HSM_EXT And FileExist(file, FileAttribute.Normal)
     End Function
     Public Sub ViewStatusBar()
 
