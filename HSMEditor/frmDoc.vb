@@ -23,7 +23,7 @@ Friend Class frmDoc
     Public bNewDoc As Boolean
 	Public sFullDocname As String
 	Public sLastFullDocname As String
-	Private g As New clsGrafo ' Document grafph
+	Private g As New clsGrafo ' Document graph
 	Private lastMouseButton As Short
 	Private instanceCtrl As clsInstanceControl ' Instance controller
 	Dim btnConf As typeButtonsConf
