@@ -27,7 +27,7 @@ namespace AddFlow4Lib
 	public interface afPictures : IPictures { }
 
 	/// <summary>
-	/// One bend or end point of a link, in twips. The GUID fills the gap after ILinks (inferred).
+	/// One bend or end point of a link, in twips. The GUID fills the gap after ILinks.
 	/// </summary>
 	[ComImport, Guid("83B0E448-D4EE-11D4-BEDF-BAB7F1EEA455"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable), InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
 	public interface ILinkPoint

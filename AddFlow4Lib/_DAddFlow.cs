@@ -14,7 +14,7 @@ namespace AddFlow4Lib
     public interface _DAddFlow
     {
         /// <summary>
-        /// Properties; their DispIds are not known from the repository and are numbered here in order.
+        /// Properties; their DispIds are numbered here in order.
         /// </summary>
         [DispId(1)] afNodes Nodes { [return: MarshalAs(UnmanagedType.Interface)] get; }
         [DispId(2)] afNode SelectedNode { [return: MarshalAs(UnmanagedType.Interface)] get; }
