@@ -112,8 +112,9 @@ nextErr:
 	
 	
 	Private Sub frmDoc_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-		' A True result from AskIfChanged keeps the window open.
-        eventArgs.cancel = g.AskIfChanged()
+		' A True result from AskIfChanged keeps the window open; once a document has cancelled
+		' the main window's close, the later documents are not asked.
+        If Not eventArgs.cancel Then eventArgs.cancel = g.AskIfChanged()
 	End Sub
 	
 	

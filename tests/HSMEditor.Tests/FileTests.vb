@@ -114,7 +114,14 @@ Public Class FileTests
                 ' Saved as "sav" saves: with the tree list generated for the new name.
                 Assert.Matches("\[Name\]\r\n +" & Regex.Escape(Path.GetFileNameWithoutExtension(file)) & "\r\n", IO.File.ReadAllText(file))
                 mainFrm.mnuFileNew.PerformClick()
-                Doc().mnuHideComments.PerformClick()
+                Dim changed = Doc()
+                changed.mnuHideComments.PerformClick()
+                mainFrm.mnuFileNew.PerformClick()
+                Dim unchanged = Doc()
+                ' Cancel on exit keeps the program and every document open, though a later document is unchanged.
+                AnswerButton("Cancel")
+                unchanged.mnuFileExit.PerformClick()
+                Assert.True(mainFrm.Visible AndAlso Not changed.IsDisposed AndAlso Not unchanged.IsDisposed)
                 ' Exiting asks too; No discards the change.
                 AnswerButton("No")
                 Doc().mnuFileExit.PerformClick()
